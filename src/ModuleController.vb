@@ -1,0 +1,122 @@
+Imports System
+Imports System.Collections.Generic
+Imports Microsoft.Practices.CompositeUI
+Imports Microsoft.Practices.CompositeUI.SmartParts
+Imports Microsoft.Practices.CompositeUI.Services
+Imports Microsoft.Practices.CompositeUI.EventBroker
+Imports TALMEBEX.Infrastructure.Interface
+Imports TALMEBEX.Infrastructure.Interface.Services
+Imports TALMEBEX.SystemAdmin.SystemWide.NewClinic.EntityTranslators
+Imports TALMEBEX.SystemAdmin.SystemWide.NewClinic.Interface
+Imports TALMEBEX.SystemAdmin.SystemWide.NewClinic.Interface.BusinessEntities
+
+
+Public Class ModuleController
+    Inherits WorkItemController
+
+
+    ''' <summary>
+    ''' Runs the module: registers the entity translator objects and adds services, menus, toolstrip items and views.
+    ''' </summary>
+    Public Overrides Sub Run()
+
+
+
+        'Register translators
+        RegisterEntityTranslators()
+
+        'Add services needed for this module
+        AddServices()
+
+        'Add main menu items
+        ExtendMenu()
+
+        'Add toolstrip items
+        ExtendToolStrip()
+
+        'Add views for this module
+        AddViews()
+
+    End Sub
+    Private Sub AddServices()
+    End Sub
+
+    Private Sub ExtendMenu()
+
+    End Sub
+
+    Private Sub ExtendToolStrip()
+
+    End Sub
+
+    Private Sub AddViews()
+
+    End Sub
+
+    ''' <summary>
+    ''' OnShowOtherNames is triggered by the "New Clinic" event and causes the new clinic
+    ''' screen to be added to the main workspace.
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    <EventSubscription("New Clinic", Thread:=ThreadOption.UserInterface)> _
+    Public Sub OnShowOtherNames(ByVal sender As Object, ByVal e As EventArgs)
+
+        'Retrieve Clinic ID if it was passed in RootWorkItem Items collection.
+        If WorkItem.RootWorkItem.Items.Contains("ClinicID") Then
+            WorkItem.State("clinicID") = WorkItem.RootWorkItem.Items("ClinicID")
+            WorkItem.RootWorkItem.Items.Remove(WorkItem.RootWorkItem.Items("ClinicID"))
+        End If
+
+        ' display popupwindow
+        Dim popupSmartPart As NewClinicView = _
+                                ShowViewInWorkspace(Of NewClinicView)("MainWorkspace")
+        ' Close popup
+        WorkItem.SmartParts.Remove(popupSmartPart)
+
+    End Sub
+
+
+    Private Sub RegisterEntityTranslators()
+        'Default ClinicsDataSet translator
+        Dim translatorService As IEntityTranslatorService = _
+            WorkItem.Services.Get(Of IEntityTranslatorService)(True)
+        translatorService.RegisterEntityTranslator( _
+            New ClinicsDatasetTranslator())
+        'Default Clinic translator
+        translatorService.RegisterEntityTranslator( _
+            New ClinicTranslator())
+
+        'Default FamilyClinic translator
+        translatorService.RegisterEntityTranslator( _
+            New FamilyClinicTranslator())
+    End Sub
+    ''' <summary>
+    ''' onErrorLogPopup is triggered by a workitem that raises an event. This event triggers this routine and results
+    ''' transfer LA clinic popup window is displayed
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e">Passed specific entity to transfer to LA clinic popup</param>
+    ''' <remarks></remarks>
+    <EventSubscription("Transfer LA Clinic PopUp", Thread:=ThreadOption.UserInterface)> _
+    Public Sub onErrorLogPopup(ByVal sender As Object, ByVal e As EventArgs(Of cClinic))
+
+        'Put Clinic Data in the WorkItem state.
+
+        WorkItem.State("transferLaClinicData") = e.Data()
+
+        Dim wiParms As TALMEBEX.Infrastructure.Library.UI.WindowSmartPartInfo
+        wiParms = New TALMEBEX.Infrastructure.Library.UI.DialogSmartPartInfo()
+
+        'Set the title for this screen.
+        wiParms.Title = "Transfer Families to New Clinic"
+
+        'Display popupwindow
+        Dim popupSmartPart As TransferLAClinicPopUp = ShowViewInWorkspace(Of TransferLAClinicPopUp)(wiParms, "ModalWindows")
+
+        ' Close popup
+        WorkItem.SmartParts.Remove(popupSmartPart)
+    End Sub
+
+End Class
