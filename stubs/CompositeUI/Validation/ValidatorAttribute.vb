@@ -1,0 +1,16 @@
+' Stand-in for the Enterprise Library Validation block: base class of an attribute that makes a validator.
+Namespace Microsoft.Practices.EnterpriseLibrary.Validation
+
+    <AttributeUsage(AttributeTargets.Property Or AttributeTargets.Field, AllowMultiple:=True, Inherited:=True)>
+    Public MustInherit Class ValidatorAttribute
+        Inherits Attribute
+
+        Public Function CreateValidator(targetType As Type) As Validator
+            Return DoCreateValidator(targetType)
+        End Function
+
+        Protected MustOverride Function DoCreateValidator(targetType As Type) As Validator
+
+    End Class
+
+End Namespace
