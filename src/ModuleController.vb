@@ -119,4 +119,37 @@ Public Class ModuleController
         WorkItem.SmartParts.Remove(popupSmartPart)
     End Sub
 
+    ''' <summary>
+    ''' OnChooseCity, OnChooseCounty and OnChooseState answer a ZIP code that fits several
+    ''' places: the matching chooser shows the choices from RootWorkItem.State("PopupInput"),
+    ''' and the pick, or on Cancel an empty item, is put into RootWorkItem.State("PopupOutput").
+    ''' </summary>
+    <EventSubscription("PopupChooseCity", Thread:=ThreadOption.UserInterface)> _
+    Public Sub OnChooseCity(ByVal sender As Object, ByVal e As EventArgs)
+        Dim popup As New CityPopUp
+        ShowChooser(popup, popup.lstCity, New ZipCodeLookUpController.Interface.BusinessEntities.cCity)
+    End Sub
+
+    <EventSubscription("PopupChooseCounty", Thread:=ThreadOption.UserInterface)> _
+    Public Sub OnChooseCounty(ByVal sender As Object, ByVal e As EventArgs)
+        Dim popup As New CountyPopUp
+        ShowChooser(popup, popup.lstCounty, New ZipCodeLookUpController.Interface.BusinessEntities.cCounty)
+    End Sub
+
+    <EventSubscription("PopupChooseState", Thread:=ThreadOption.UserInterface)> _
+    Public Sub OnChooseState(ByVal sender As Object, ByVal e As EventArgs)
+        Dim popup As New StatePopUp
+        ShowChooser(popup, popup.lstState, New ZipCodeLookUpController.Interface.BusinessEntities.cState)
+    End Sub
+
+    Private Sub ShowChooser(ByVal popup As Form, ByVal choices As ListBox, ByVal emptyItem As Object)
+        choices.DataSource = WorkItem.RootWorkItem.State("PopupInput")
+        If popup.ShowDialog() = DialogResult.OK AndAlso choices.SelectedItem IsNot Nothing Then
+            WorkItem.RootWorkItem.State("PopupOutput") = choices.SelectedItem
+        Else
+            WorkItem.RootWorkItem.State("PopupOutput") = emptyItem
+        End If
+        popup.Dispose()
+    End Sub
+
 End Class

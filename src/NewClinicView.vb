@@ -20,8 +20,7 @@ Partial Public Class NewClinicView
         Me.TopLevel = False
     End Sub
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
-        ' Reset before the view is built so ctrlTransferFamilies starts with the transfer link
-        ' disabled.
+        ' Reset before the view is built: no families of this clinic have been transferred yet.
         _presenter.WorkItem.State("FamiliesTransfered") = False
 
         _presenter.OnViewReady()
@@ -199,8 +198,8 @@ Partial Public Class NewClinicView
     End Sub
     Private Sub ctrlTransferFamilies()
         ' The state entry may be Nothing, so it is checked before CBool; the link is enabled only
-        ' after a transfer has produced a non-empty family list.
-        If Not _presenter.WorkItem.State("FamiliesTransfered") Is Nothing AndAlso CBool(_presenter.WorkItem.State("FamiliesTransfered")) Then
+        ' while the clinic has families that have not been transferred yet.
+        If _presenter.WorkItem.State("FamiliesTransfered") Is Nothing OrElse Not CBool(_presenter.WorkItem.State("FamiliesTransfered")) Then
             'if Familiy Clinic list comes empty the control bindingsource becomes inconsistent but update its data anyway
             If _presenter.FamilyClinic Is Nothing OrElse _presenter.FamilyClinic.Count = 0 Then
                 llblTransferFamilies.Enabled = False

@@ -139,7 +139,7 @@ Public Class NewClinicViewPresenter
         ' one, a new clinic is built.
         If WorkItem.State("clinicID") Is Nothing = False Then
             Dim selectedClinicID As Guid = DirectCast(WorkItem.State("clinicID"), Guid)
-            WorkItem.State("ClinicID") = Nothing
+            WorkItem.State("clinicID") = Nothing
             ClinicID = selectedClinicID
             Me.NewMode = False
             BindView(False)
@@ -551,15 +551,14 @@ Public Class NewClinicViewPresenter
             Dim hs As New Hashtable
 
             ' The duplicate check runs only when a clinic ID and a local agency are set and
-            ' the ID differs from the one loaded (OriginalID). A match needs both FFClinicID
+            ' the ID differs from the one loaded or last saved (OriginalID). A match needs both FFClinicID
             ' and FFLocalAgencyID, so clinic 12 under agency 3 and clinic 12 under agency 5
             ' both pass. Note "And", not "AndAlso": both of the first two comparisons are
             ' always evaluated.
             If item.FFClinicID <> 0 And item.FFLocalAgencyID > 0 AndAlso item.FFClinicID <> OriginalID Then
 
                 ' The clinic list is fetched once and reused for later validations until Save
-                ' sets _vcList back to Nothing, so a just-saved ID is seen as taken on the
-                ' next check.
+                ' sets _vcList back to Nothing.
                 If _vcList Is Nothing Then _vcList = GetValidateAllClinic
 
 
@@ -695,6 +694,7 @@ Public Class NewClinicViewPresenter
                     savedClinicID = _clinicEntity.FFClinicID
                     clinicEntity = _SystemAdminService.SaveClinics(_clinicEntity.ID, clinicEntity)
                     _clinicDatasetEntity = _translator.Translate(Of cClinicsDatasetEntity)(clinicEntity)
+                    SetClinicID()
                     ' After a save, the agency/clinic cache is refreshed and the validation
                     ' list is dropped, so the next duplicate check sees the saved clinic.
                     _cacheService.UpdateAgencyClinic()

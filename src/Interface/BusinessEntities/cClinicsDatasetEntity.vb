@@ -1,0 +1,27 @@
+Imports TALMEBEX.Infrastructure.Interface.BusinessEntities
+
+Namespace [Interface].BusinessEntities
+
+    ''' <summary>
+    ''' The clinics the screen works on, each with its family-clinic rows.
+    ''' </summary>
+    Public Class cClinicsDatasetEntity
+
+        Public Property cClinicList As New ClientList(Of cClinic)
+
+        ''' <summary>
+        ''' True when a clinic or one of its family-clinic rows is new or changed.
+        ''' </summary>
+        Public Function CheckIfSaveNeeded() As Boolean
+            For Each clinic As cClinic In cClinicList
+                If clinic.isNew OrElse clinic.isChanged Then Return True
+                For Each familyClinic As cFamilyClinic In clinic.cFamilyClinicList
+                    If familyClinic.isNew OrElse familyClinic.isChanged Then Return True
+                Next
+            Next
+            Return False
+        End Function
+
+    End Class
+
+End Namespace
