@@ -10,11 +10,17 @@ Imports System.Runtime.ExceptionServices
 Friend Module Ui
 
     Private _invoker As Form
+    Private ReadOnly _uiFailures As New List(Of Exception)
 
+    ''' <summary>
+    ''' Runs the steps on the UI thread. An exception on that thread fails the test; a step that
+    ''' hangs in a window nobody answers fails it after a minute, and the windows are closed.
+    ''' </summary>
     Public Sub Run(ByVal action As Action)
         If _invoker Is Nothing Then
             Dim ready As New ManualResetEvent(False)
             Dim thread As New Thread(Sub()
+                                         AddHandler Application.ThreadException, Sub(sender, e) _uiFailures.Add(e.Exception)
                                          _invoker = New Form()
                                          Dim handle As IntPtr = _invoker.Handle
                                          ready.Set()
@@ -25,15 +31,30 @@ Friend Module Ui
             thread.Start()
             ready.WaitOne()
         End If
-        Dim failure As Exception = Nothing
-        _invoker.Invoke(New MethodInvoker(Sub()
-                                              Try
-                                                  action()
-                                              Catch ex As Exception
-                                                  failure = ex
-                                              End Try
-                                          End Sub))
-        If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+        _uiFailures.Clear()
+        Dim done As New ManualResetEvent(False)
+        _invoker.BeginInvoke(New MethodInvoker(Sub()
+                                                   Try
+                                                       action()
+                                                   Catch ex As Exception
+                                                       _uiFailures.Add(ex)
+                                                   Finally
+                                                       For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                           If form IsNot _invoker Then form.Dispose()
+                                                       Next
+                                                       done.Set()
+                                                   End Try
+                                               End Sub))
+        If Not done.WaitOne(60000) Then
+            _invoker.BeginInvoke(New MethodInvoker(Sub()
+                                                       For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                           If form IsNot _invoker AndAlso form.Modal Then form.Close()
+                                                       Next
+                                                   End Sub))
+            done.WaitOne(10000)
+            _uiFailures.Add(New TimeoutException("A window was left open with nobody to answer it."))
+        End If
+        If _uiFailures.Count > 0 Then ExceptionDispatchInfo.Capture(_uiFailures(0)).Throw()
     End Sub
 
     Public Sub Pump()
@@ -44,20 +65,18 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' Once a modal window whose text or message holds <paramref name="caption"/> opens, runs
-    ''' <paramref name="act"/> on it (if any) and presses its button <paramref name="button"/>.
-    ''' The text of the window's labels is collected into <paramref name="seen"/>.
+    ''' Once a window titled <paramref name="caption"/> is open, runs <paramref name="act"/> on
+    ''' it (if any) and presses its button <paramref name="button"/>.
     ''' </summary>
-    Public Sub Answer(ByVal caption As String, ByVal button As String, Optional ByVal act As Action(Of Form) = Nothing, Optional ByVal seen As List(Of String) = Nothing)
+    Public Sub Answer(ByVal caption As String, ByVal button As String, Optional ByVal act As Action(Of Form) = Nothing)
         Dim timer As New System.Windows.Forms.Timer()
         timer.Interval = 100
         AddHandler timer.Tick, Sub()
-                                   For Each form As Form In Application.OpenForms
-                                       If Not form.Visible OrElse Not (form.Text & AllText(form)).Contains(caption) Then Continue For
+                                   For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If Not form.Visible OrElse form.Text <> caption Then Continue For
                                        Dim target As Button = FindButton(form, button)
                                        If target Is Nothing Then Continue For
                                        timer.Stop()
-                                       If seen IsNot Nothing Then seen.Add(AllText(form))
                                        If act IsNot Nothing Then act(form)
                                        target.PerformClick()
                                        Exit For
@@ -65,14 +84,6 @@ Friend Module Ui
                                End Sub
         timer.Start()
     End Sub
-
-    Private Function AllText(ByVal parent As Control) As String
-        Dim text As String = ""
-        For Each child As Control In parent.Controls
-            text &= child.Text & " " & AllText(child)
-        Next
-        Return text
-    End Function
 
     Private Function FindButton(ByVal parent As Control, ByVal text As String) As Button
         For Each child As Control In parent.Controls

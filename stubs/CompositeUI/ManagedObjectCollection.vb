@@ -62,7 +62,7 @@ Namespace Microsoft.Practices.CompositeUI
 
         Public Sub Remove(item As TItem)
             For Each pair As KeyValuePair(Of String, TItem) In _items
-                If CObj(pair.Value) Is CObj(item) Then
+                If Object.Equals(pair.Value, item) Then
                     _items.Remove(pair.Key)
                     _workItem.Broker.Unwire(item)
                     Return

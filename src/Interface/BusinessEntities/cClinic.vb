@@ -210,7 +210,7 @@ Namespace [Interface].BusinessEntities
                 Return _phoneNumber
             End Get
             Set(ByVal value As String)
-                SetValue(_phoneNumber, value, "PhoneNumber")
+                SetValue(_phoneNumber, NumberOrEmpty(value), "PhoneNumber")
             End Set
         End Property
 
@@ -228,7 +228,7 @@ Namespace [Interface].BusinessEntities
                 Return _faxNumber
             End Get
             Set(ByVal value As String)
-                SetValue(_faxNumber, value, "FaxNumber")
+                SetValue(_faxNumber, NumberOrEmpty(value), "FaxNumber")
             End Set
         End Property
 
@@ -407,6 +407,15 @@ Namespace [Interface].BusinessEntities
                 End If
             End Set
         End Property
+
+        ''' <summary>
+        ''' A phone or fax box that was cleared gives back its empty mask, such as "(   )    -":
+        ''' a number without digits is stored as empty.
+        ''' </summary>
+        Private Shared Function NumberOrEmpty(ByVal value As String) As String
+            If value Is Nothing OrElse Not value.Any(AddressOf Char.IsDigit) Then Return String.Empty
+            Return value
+        End Function
 
         Public Property InsertStfpID As Guid
         Public Property InsertDt As Date

@@ -9,7 +9,7 @@ Namespace Microsoft.Practices.CompositeUI.WinForms
 
         Private ReadOnly _owner As IWin32Window
         Private ReadOnly _smartParts As New List(Of Object)
-        Private ReadOnly _hosts As New Dictionary(Of Control, Form)
+        Private ReadOnly _windows As New Dictionary(Of Object, Form)
 
         Public Sub New()
             Me.New(Nothing)
@@ -29,37 +29,35 @@ Namespace Microsoft.Practices.CompositeUI.WinForms
             Show(smartPart, New SmartPartInfo())
         End Sub
 
-        ' Returns only when the dialog holding the smart part has closed.
+        ' Returns only when the dialog window of the smart part has closed. A Form is itself the
+        ' window (a form inside another form would be disabled while its host is modal); any
+        ' other control gets a window of its own.
         Public Sub Show(smartPart As Object, smartPartInfo As ISmartPartInfo) Implements IWorkspace.Show
-            Dim control As Control = DirectCast(smartPart, Control)
-            Dim form As Form = TryCast(control, Form)
-            If form IsNot Nothing Then
-                form.TopLevel = False
-                form.FormBorderStyle = FormBorderStyle.None
+            Dim window As Form = TryCast(smartPart, Form)
+            If window Is Nothing Then
+                Dim control As Control = DirectCast(smartPart, Control)
+                window = New Form()
+                window.ClientSize = control.Size
+                control.Dock = DockStyle.Fill
+                window.Controls.Add(control)
             End If
-            Dim host As New Form()
-            host.Text = smartPartInfo.Title
-            host.ClientSize = control.Size
-            host.FormBorderStyle = FormBorderStyle.FixedDialog
-            host.StartPosition = FormStartPosition.CenterParent
-            host.MinimizeBox = False
-            host.MaximizeBox = False
-            host.ShowInTaskbar = False
-            control.Dock = DockStyle.Fill
-            host.Controls.Add(control)
-            control.Visible = True
+            window.TopLevel = True
+            window.Text = smartPartInfo.Title
+            window.FormBorderStyle = FormBorderStyle.FixedDialog
+            window.StartPosition = FormStartPosition.CenterParent
+            window.MinimizeBox = False
+            window.MaximizeBox = False
+            window.ShowInTaskbar = False
             _smartParts.Add(smartPart)
-            _hosts.Add(control, host)
-            host.ShowDialog(_owner)
-            host.Controls.Remove(control)
-            _hosts.Remove(control)
+            _windows.Add(smartPart, window)
+            window.ShowDialog(_owner)
+            _windows.Remove(smartPart)
             _smartParts.Remove(smartPart)
-            host.Dispose()
         End Sub
 
         Public Sub Close(smartPart As Object) Implements IWorkspace.Close
-            Dim host As Form = Nothing
-            If _hosts.TryGetValue(DirectCast(smartPart, Control), host) Then host.Close()
+            Dim window As Form = Nothing
+            If _windows.TryGetValue(smartPart, window) Then window.Close()
         End Sub
 
     End Class
