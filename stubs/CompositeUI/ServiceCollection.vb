@@ -39,10 +39,6 @@ Namespace Microsoft.Practices.CompositeUI
             Return Nothing
         End Function
 
-        Public Function Contains(serviceType As Type) As Boolean
-            Return [Get](serviceType, False) IsNot Nothing
-        End Function
-
     End Class
 
 End Namespace

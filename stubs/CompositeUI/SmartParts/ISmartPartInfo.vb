@@ -3,7 +3,6 @@ Namespace Microsoft.Practices.CompositeUI.SmartParts
 
     Public Interface ISmartPartInfo
         Property Title As String
-        Property Description As String
     End Interface
 
 End Namespace

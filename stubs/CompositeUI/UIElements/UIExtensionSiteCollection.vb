@@ -14,10 +14,6 @@ Namespace Microsoft.Practices.CompositeUI.UIElements
             _sites.Add(siteName, New UIExtensionSite(toolStrip))
         End Sub
 
-        Public Function Contains(siteName As String) As Boolean
-            Return Item(siteName) IsNot Nothing
-        End Function
-
         Default Public ReadOnly Property Item(siteName As String) As UIExtensionSite
             Get
                 Dim site As UIExtensionSite = Nothing
