@@ -20,6 +20,10 @@ Namespace TALMEBEX.LAClinicCountiesController.Interface.BusinessEntities
         Public Property Name As String
         Public Property Status As String
         Public Property LocalAgency_FFID_Name As String
+
+        Friend Function Copy() As cLocalAgency
+            Return DirectCast(MemberwiseClone(), cLocalAgency)
+        End Function
     End Class
 
     Public Class cLocalAgenciesEntity
@@ -36,6 +40,10 @@ Namespace TALMEBEX.LAClinicCountiesController.Interface.BusinessEntities
         Public Property FFLocalAgencyID As Short
         Public Property ClinicName As String
         Public Property AgencyFFID_ClinicFFID_ClinicName As String
+
+        Friend Function Copy() As cClinicList
+            Return DirectCast(MemberwiseClone(), cClinicList)
+        End Function
     End Class
 
 End Namespace
@@ -66,7 +74,7 @@ Namespace TALMEBEX.LAClinicCountiesController.Services
         Public Function GetClinics() As ClientList(Of cClinicList) Implements ILocalAgencyService.GetClinics
             Dim result As New ClientList(Of cClinicList)()
             For Each cached As cClinicList In AgencyClinicCache.Clinics
-                result.Add(CopyClinic(cached))
+                result.Add(cached.Copy())
             Next
             Return result
         End Function
@@ -78,7 +86,7 @@ Namespace TALMEBEX.LAClinicCountiesController.Services
             Dim result As New ClientList(Of cLocalAgency)()
             For Each cached As cLocalAgency In AgencyClinicCache.Agencies
                 If includeInactive OrElse cached.Status = "A" Then
-                    result.Add(CopyAgency(cached))
+                    result.Add(cached.Copy())
                 End If
             Next
             Return result
@@ -90,7 +98,7 @@ Namespace TALMEBEX.LAClinicCountiesController.Services
         Public Function GetLocalAgencyByID(ByVal id As Guid) As cLocalAgency Implements ILocalAgencyService.GetLocalAgencyByID
             For Each cached As cLocalAgency In AgencyClinicCache.Agencies
                 If cached.ID = id Then
-                    Return CopyAgency(cached)
+                    Return cached.Copy()
                 End If
             Next
             Return Nothing
@@ -100,26 +108,6 @@ Namespace TALMEBEX.LAClinicCountiesController.Services
             Dim result As New cLocalAgenciesEntity()
             result.cLocalAgencyList = GetLocalAgencies(includeInactive)
             Return result
-        End Function
-
-        Private Shared Function CopyAgency(ByVal source As cLocalAgency) As cLocalAgency
-            Dim copy As New cLocalAgency()
-            copy.ID = source.ID
-            copy.FFLocalAgencyID = source.FFLocalAgencyID
-            copy.Name = source.Name
-            copy.Status = source.Status
-            copy.LocalAgency_FFID_Name = source.LocalAgency_FFID_Name
-            Return copy
-        End Function
-
-        Private Shared Function CopyClinic(ByVal source As cClinicList) As cClinicList
-            Dim copy As New cClinicList()
-            copy.ID = source.ID
-            copy.FFClinicID = source.FFClinicID
-            copy.FFLocalAgencyID = source.FFLocalAgencyID
-            copy.ClinicName = source.ClinicName
-            copy.AgencyFFID_ClinicFFID_ClinicName = source.AgencyFFID_ClinicFFID_ClinicName
-            Return copy
         End Function
 
     End Class

@@ -110,43 +110,13 @@ Namespace TALMEBEX.SystemAdminProxyService
         ''' A copy with both flags cleared and every date in UTC.
         ''' </summary>
         Private Shared Function CopyClinic(ByVal source As Clinic) As Clinic
-            Dim copy As New Clinic()
-            copy.ID = source.ID
-            copy.FFClinicID = source.FFClinicID
-            copy.Name = source.Name
-            copy.LA_ID = source.LA_ID
-            copy.FFLocalAgencyID = source.FFLocalAgencyID
-            copy.PhysicalStreetAddrLine1 = source.PhysicalStreetAddrLine1
-            copy.PhysicalStreetAddrLine2 = source.PhysicalStreetAddrLine2
-            copy.PhysicalSuite = source.PhysicalSuite
-            copy.PhysicalCity = source.PhysicalCity
-            copy.PhysicalState = source.PhysicalState
-            copy.PhysicalCountyNm = source.PhysicalCountyNm
-            copy.PhysicalZipCode = source.PhysicalZipCode
-            copy.PhysicalZipPlus4 = source.PhysicalZipPlus4
-            copy.AttentionNm = source.AttentionNm
-            copy.PhoneNumber = source.PhoneNumber
-            copy.PhoneExt = source.PhoneExt
-            copy.FaxNumber = source.FaxNumber
-            copy.EmailAddress = source.EmailAddress
-            copy.AltitudeCd = source.AltitudeCd
-            copy.ScalesUsedCd = source.ScalesUsedCd
-            copy.ScheduleIntervalNr = source.ScheduleIntervalNr
-            copy.DisconnectedClinicIn = source.DisconnectedClinicIn
-            copy.InventoryPointIn = source.InventoryPointIn
-            copy.SeparateSnapshotIn = source.SeparateSnapshotIn
-            copy.AutoDialerIn = source.AutoDialerIn
-            copy.ADMissedApptIn = source.ADMissedApptIn
-            copy.ADFutureApptIn = source.ADFutureApptIn
-            copy.ADDaysNr = source.ADDaysNr
-            copy.NDTInstanceNm = source.NDTInstanceNm
-            copy.NDTComputerNm = source.NDTComputerNm
+            Dim copy As Clinic = source.Copy()
+            copy.isNew = False
+            copy.isChanged = False
             copy.StatusEffectiveDt = source.StatusEffectiveDt.ToUniversalTime()
             copy.StatusEndDt = ToUtc(source.StatusEndDt)
             copy.EBTStartDt = ToUtc(source.EBTStartDt)
-            copy.InsertStfpID = source.InsertStfpID
             copy.InsertDt = source.InsertDt.ToUniversalTime()
-            copy.ModifyStfpID = source.ModifyStfpID
             copy.ModifyDt = source.ModifyDt.ToUniversalTime()
             Return copy
         End Function
@@ -155,13 +125,10 @@ Namespace TALMEBEX.SystemAdminProxyService
         ''' A copy with both flags cleared and every date in UTC.
         ''' </summary>
         Private Shared Function CopyFamilyClinic(ByVal source As FamilyClinic) As FamilyClinic
-            Dim copy As New FamilyClinic()
-            copy.ID = source.ID
-            copy.Cln_ID = source.Cln_ID
-            copy.BFam_ID = source.BFam_ID
-            copy.InsertStfpID = source.InsertStfpID
+            Dim copy As FamilyClinic = source.Copy()
+            copy.isNew = False
+            copy.isChanged = False
             copy.InsertDt = source.InsertDt.ToUniversalTime()
-            copy.ModifyStfpID = source.ModifyStfpID
             copy.ModifyDt = source.ModifyDt.ToUniversalTime()
             copy.EffectiveDt = source.EffectiveDt.ToUniversalTime()
             copy.EndDt = ToUtc(source.EndDt)

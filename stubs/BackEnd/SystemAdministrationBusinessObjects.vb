@@ -46,6 +46,11 @@ Namespace TALMEBEX.Services.SystemAdministration.BusinessObjects
         Public Property InsertDt As Date
         Public Property ModifyStfpID As Guid
         Public Property ModifyDt As Date
+
+        ' A copy with the same values, for the store and its callers.
+        Friend Function Copy() As Clinic
+            Return DirectCast(MemberwiseClone(), Clinic)
+        End Function
     End Class
 
     ''' <summary>
@@ -63,6 +68,11 @@ Namespace TALMEBEX.Services.SystemAdministration.BusinessObjects
         Public Property ModifyDt As Date
         Public Property EffectiveDt As Date
         Public Property EndDt As Date?
+
+        ' A copy with the same values, for the store and its callers.
+        Friend Function Copy() As FamilyClinic
+            Return DirectCast(MemberwiseClone(), FamilyClinic)
+        End Function
     End Class
 
     ''' <summary>
