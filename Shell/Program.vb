@@ -3,10 +3,6 @@ Imports TALMEBEX.Infrastructure.Interface.Services
 Imports TALMEBEX.Infrastructure.Library
 Imports TALMEBEX.SystemAdmin.SystemWide.NewClinic
 
-''' <summary>
-''' Starts the host: the root WorkItem with the services the module asks for, the main window,
-''' and the New Clinic module, loaded the way the application shell loads a module.
-''' </summary>
 Public Module Program
 
     <STAThread()> _

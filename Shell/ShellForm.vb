@@ -7,29 +7,19 @@ Imports TALMEBEX.ErrorMessageController.Interface.BusinessEntities
 Imports TALMEBEX.LAClinicCountiesController.Interface.Services
 Imports TALMEBEX.LAClinicCountiesController.Interface.BusinessEntities
 
-''' <summary>
-''' The main window: a menu that opens the New Clinic screen (blank, or for one of the current
-''' clinics), a tool strip that views add their Save task to, a Close button, the main
-''' workspace, the modal window workspace, and the list of the messages views publish.
-''' </summary>
 Public Class ShellForm
     Inherits Form
 
     <EventPublication("New Clinic")> Public Event NewClinic As EventHandler
     <EventPublication("Close")> Public Event CloseView As EventHandler(Of EventArgs(Of Boolean))
 
-    Private ReadOnly _rootWorkItem As WorkItem
     Private ReadOnly _clinicsMenu As New ToolStripMenuItem("&Clinics")
     Private ReadOnly _messages As New ListBox()
 
-    Public ReadOnly Property RootWorkItem() As WorkItem
-        Get
-            Return _rootWorkItem
-        End Get
-    End Property
+    Public ReadOnly Property RootWorkItem As WorkItem
 
     Public Sub New(<ServiceDependency()> ByVal rootWorkItem As WorkItem)
-        _rootWorkItem = rootWorkItem
+        Me.RootWorkItem = rootWorkItem
         Text = "Clinic Administration"
         ClientSize = New Size(900, 760)
 
@@ -60,15 +50,12 @@ Public Class ShellForm
         rootWorkItem.UIExtensionSites.RegisterSite("MainToolStrip", toolStrip)
     End Sub
 
-    ''' <summary>
-    ''' Lists the current clinics under the New Clinic item each time the menu opens.
-    ''' </summary>
     Private Sub OnClinicsMenuOpening(ByVal sender As Object, ByVal e As System.EventArgs)
         While _clinicsMenu.DropDownItems.Count > 1
             _clinicsMenu.DropDownItems.RemoveAt(1)
         End While
         _clinicsMenu.DropDownItems.Add(New ToolStripSeparator())
-        Dim clinics As ClientList(Of cClinicList) = _rootWorkItem.Services.Get(Of ILocalAgencyService)(True).GetClinics()
+        Dim clinics As ClientList(Of cClinicList) = RootWorkItem.Services.Get(Of ILocalAgencyService)(True).GetClinics()
         For Each clinic As cClinicList In clinics
             Dim item As ToolStripItem = _clinicsMenu.DropDownItems.Add(clinic.AgencyFFID_ClinicFFID_ClinicName, Nothing, AddressOf OnClinicClick)
             item.Tag = clinic.ID
@@ -80,7 +67,7 @@ Public Class ShellForm
     End Sub
 
     Private Sub OnClinicClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        _rootWorkItem.Items.Add(DirectCast(sender, ToolStripItem).Tag, "ClinicID")
+        RootWorkItem.Items.Add(DirectCast(sender, ToolStripItem).Tag, "ClinicID")
         RaiseEvent NewClinic(Me, System.EventArgs.Empty)
     End Sub
 

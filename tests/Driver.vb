@@ -2,10 +2,6 @@ Imports Microsoft.Practices.CompositeUI.WinForms
 Imports TALMEBEX.Shell
 Imports TALMEBEX.SystemAdmin.SystemWide.NewClinic
 
-''' <summary>
-''' Starts the shell with its own start-up code and acts on it as a user does: the menu, the
-''' tool strip, typing into the screen's fields and leaving them.
-''' </summary>
 Friend Module Driver
 
     Public Function StartShell() As ShellForm
@@ -54,13 +50,11 @@ Friend Module Driver
         Return Field(Of ToolStrip)(shell, "tsMain").Items(name)
     End Function
 
-    ''' <summary>Types the text into the box and leaves it, so it is validated.</summary>
     Public Sub Type(ByVal box As Control, ByVal text As String)
         box.Text = text
         Leave(box)
     End Sub
 
-    ''' <summary>Leaves the box: it is validated, as when the focus moves on.</summary>
     Public Sub Leave(ByVal box As Control)
         Raise(box, "OnValidating", New System.ComponentModel.CancelEventArgs())
         Raise(box, "OnValidated", System.EventArgs.Empty)

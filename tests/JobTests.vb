@@ -5,9 +5,6 @@ Imports TALMEBEX.SystemAdmin.SystemWide.NewClinic
 Imports TALMEBEX.SystemAdmin.SystemWide.NewClinic.Interface.BusinessEntities
 Imports TALMEBEX.Services.SystemAdministration.BusinessObjects
 
-''' <summary>
-''' One test for each job of the module, each run from the shell as a user would.
-''' </summary>
 Public Class JobTests
 
     Friend Shared ReadOnly MainStreetID As New Guid("c0000000-0000-0000-0000-000000000111")
@@ -21,7 +18,6 @@ Public Class JobTests
         Return BackEndStore.FamilyClinics.Where(Function(f) f.Cln_ID = clinicID AndAlso Not f.EndDt.HasValue).Count()
     End Function
 
-    ''' <summary>Picks the item as the user does: the combo has the focus when it changes.</summary>
     Friend Shared Sub Choose(ByVal combo As ListControl, ByVal text As String)
         Dim items As IList = CObj(combo).Items
         combo.Focus()

@@ -4,10 +4,6 @@ Imports TALMEBEX.Infrastructure.Interface.Services
 Imports TALMEBEX.SystemAdmin.SystemWide.NewClinic.Interface.BusinessEntities
 Imports TALMEBEX.Services.SystemAdministration.BusinessObjects
 
-''' <summary>
-''' The rules, branches and error paths the jobs rest on, run through the module as the shell
-''' joins it.
-''' </summary>
 Public Class RuleTests
 
     Private Const DuplicateID As String = "Clinic ID is already used by another clinic of this local agency."

@@ -3,19 +3,11 @@ Imports System.Runtime.ExceptionServices
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>
-''' Runs the tests' steps on one UI thread with its own message loop, as the shell's thread would,
-''' and answers message boxes and popups through their buttons.
-''' </summary>
 Friend Module Ui
 
     Private _invoker As Form
     Private ReadOnly _uiFailures As New List(Of Exception)
 
-    ''' <summary>
-    ''' Runs the steps on the UI thread. An exception on that thread fails the test; a step that
-    ''' hangs in a window nobody answers fails it after a minute, and the windows are closed.
-    ''' </summary>
     Public Sub Run(ByVal action As Action)
         If _invoker Is Nothing Then
             Dim ready As New ManualResetEvent(False)
@@ -64,10 +56,6 @@ Friend Module Ui
         Next
     End Sub
 
-    ''' <summary>
-    ''' Once a window titled <paramref name="caption"/> is open, runs <paramref name="act"/> on
-    ''' it (if any) and presses its button <paramref name="button"/>.
-    ''' </summary>
     Public Sub Answer(ByVal caption As String, ByVal button As String, Optional ByVal act As Action(Of Form) = Nothing)
         Dim timer As New System.Windows.Forms.Timer()
         timer.Interval = 100

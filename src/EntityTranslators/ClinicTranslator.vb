@@ -6,18 +6,9 @@ Imports TALMEBEX.LoginController.Services
 
 Namespace EntityTranslators
 
-    ''' <summary>
-    ''' Translates a clinic both ways, in the way FamilyClinicTranslator does a family-clinic
-    ''' row: dates are stored in UTC and shown in local time, a new or changed clinic gets the
-    ''' current staff member and the current time as its inserter/modifier, and a loaded clinic
-    ''' keeps its loaded values in OriginalValues, so it knows when it was changed.
-    ''' </summary>
     Public Class ClinicTranslator
         Inherits EntityMapperTranslator(Of cClinic, Clinic)
 
-        ''' <summary>
-        ''' The properties a loaded clinic compares with what was loaded.
-        ''' </summary>
         Private Shared ReadOnly _trackedProperties As String() = New String() { _
                 "ID", "FFClinicID", "Name", "LA_ID", "FFLocalAgencyID", "PhysicalStreetAddrLine1", _
                 "PhysicalStreetAddrLine2", "PhysicalSuite", "PhysicalCity", "PhysicalState", _
@@ -32,38 +23,7 @@ Namespace EntityTranslators
             ByVal value As cClinic) As Clinic
 
             Dim returnValue As New Clinic()
-            returnValue.isNew = value.isNew
-            returnValue.isChanged = value.isChanged
-            returnValue.ID = value.ID
-            returnValue.FFClinicID = value.FFClinicID
-            returnValue.Name = value.Name
-            returnValue.LA_ID = value.LA_ID
-            returnValue.FFLocalAgencyID = value.FFLocalAgencyID
-            returnValue.PhysicalStreetAddrLine1 = value.PhysicalStreetAddrLine1
-            returnValue.PhysicalStreetAddrLine2 = value.PhysicalStreetAddrLine2
-            returnValue.PhysicalSuite = value.PhysicalSuite
-            returnValue.PhysicalCity = value.PhysicalCity
-            returnValue.PhysicalState = value.PhysicalState
-            returnValue.PhysicalCountyNm = value.PhysicalCountyNm
-            returnValue.PhysicalZipCode = value.PhysicalZipCode
-            returnValue.PhysicalZipPlus4 = value.PhysicalZipPlus4
-            returnValue.AttentionNm = value.AttentionNm
-            returnValue.PhoneNumber = value.PhoneNumber
-            returnValue.PhoneExt = value.PhoneExt
-            returnValue.FaxNumber = value.FaxNumber
-            returnValue.EmailAddress = value.EmailAddress
-            returnValue.AltitudeCd = value.AltitudeCd
-            returnValue.ScalesUsedCd = value.ScalesUsedCd
-            returnValue.ScheduleIntervalNr = value.ScheduleIntervalNr
-            returnValue.DisconnectedClinicIn = value.DisconnectedClinicIn
-            returnValue.InventoryPointIn = value.InventoryPointIn
-            returnValue.SeparateSnapshotIn = value.SeparateSnapshotIn
-            returnValue.AutoDialerIn = value.AutoDialerIn
-            returnValue.ADMissedApptIn = value.ADMissedApptIn
-            returnValue.ADFutureApptIn = value.ADFutureApptIn
-            returnValue.ADDaysNr = value.ADDaysNr
-            returnValue.NDTInstanceNm = value.NDTInstanceNm
-            returnValue.NDTComputerNm = value.NDTComputerNm
+            CopyProperties(value, returnValue)
             returnValue.StatusEffectiveDt = value.StatusEffectiveDt.ToUniversalTime
             If value.StatusEndDt.HasValue Then
                 returnValue.StatusEndDt = value.StatusEndDt.Value.ToUniversalTime
@@ -94,40 +54,7 @@ Namespace EntityTranslators
             ByVal value As Clinic) As cClinic
 
             Dim returnValue As New cClinic()
-            returnValue.ID = value.ID
-            returnValue.FFClinicID = value.FFClinicID
-            returnValue.Name = value.Name
-            returnValue.LA_ID = value.LA_ID
-            returnValue.FFLocalAgencyID = value.FFLocalAgencyID
-            returnValue.PhysicalStreetAddrLine1 = value.PhysicalStreetAddrLine1
-            returnValue.PhysicalStreetAddrLine2 = value.PhysicalStreetAddrLine2
-            returnValue.PhysicalSuite = value.PhysicalSuite
-            returnValue.PhysicalCity = value.PhysicalCity
-            returnValue.PhysicalState = value.PhysicalState
-            returnValue.PhysicalCountyNm = value.PhysicalCountyNm
-            returnValue.PhysicalZipCode = value.PhysicalZipCode
-            returnValue.PhysicalZipPlus4 = value.PhysicalZipPlus4
-            returnValue.AttentionNm = value.AttentionNm
-            returnValue.PhoneNumber = value.PhoneNumber
-            returnValue.PhoneExt = value.PhoneExt
-            returnValue.FaxNumber = value.FaxNumber
-            returnValue.EmailAddress = value.EmailAddress
-            returnValue.AltitudeCd = value.AltitudeCd
-            returnValue.ScalesUsedCd = value.ScalesUsedCd
-            returnValue.ScheduleIntervalNr = value.ScheduleIntervalNr
-            returnValue.DisconnectedClinicIn = value.DisconnectedClinicIn
-            returnValue.InventoryPointIn = value.InventoryPointIn
-            returnValue.SeparateSnapshotIn = value.SeparateSnapshotIn
-            returnValue.AutoDialerIn = value.AutoDialerIn
-            returnValue.ADMissedApptIn = value.ADMissedApptIn
-            returnValue.ADFutureApptIn = value.ADFutureApptIn
-            returnValue.ADDaysNr = value.ADDaysNr
-            returnValue.NDTInstanceNm = value.NDTInstanceNm
-            returnValue.NDTComputerNm = value.NDTComputerNm
-            returnValue.InsertStfpID = value.InsertStfpID
-            returnValue.InsertDt = value.InsertDt
-            returnValue.ModifyStfpID = value.ModifyStfpID
-            returnValue.ModifyDt = value.ModifyDt
+            CopyProperties(value, returnValue)
             returnValue.StatusEffectiveDt = value.StatusEffectiveDt.ToLocalTime
             If value.StatusEndDt.HasValue Then
                 returnValue.StatusEndDt = value.StatusEndDt.Value.ToLocalTime
@@ -148,6 +75,15 @@ Namespace EntityTranslators
 
             Return returnValue
         End Function
+
+        Private Shared Sub CopyProperties(ByVal source As Object, ByVal target As Object)
+            For Each targetProperty As Reflection.PropertyInfo In target.GetType().GetProperties()
+                Dim sourceProperty As Reflection.PropertyInfo = source.GetType().GetProperty(targetProperty.Name)
+                If sourceProperty IsNot Nothing AndAlso targetProperty.CanWrite Then
+                    targetProperty.SetValue(target, sourceProperty.GetValue(source, Nothing), Nothing)
+                End If
+            Next
+        End Sub
 
     End Class
 

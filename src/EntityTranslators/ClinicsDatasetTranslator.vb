@@ -4,11 +4,6 @@ Imports TALMEBEX.Services.SystemAdministration.BusinessObjects
 
 Namespace EntityTranslators
 
-    ''' <summary>
-    ''' Translates the clinics dataset both ways. Each clinic goes through ClinicTranslator and
-    ''' each family-clinic row through FamilyClinicTranslator, by way of the translator service;
-    ''' on the client side the family-clinic rows hang under their clinic.
-    ''' </summary>
     Public Class ClinicsDatasetTranslator
         Inherits EntityMapperTranslator(Of cClinicsDatasetEntity, ClinicsDatasetEntity)
 

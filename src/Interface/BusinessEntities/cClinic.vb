@@ -3,11 +3,6 @@ Imports TALMEBEX.Infrastructure.Interface.BusinessEntities
 
 Namespace [Interface].BusinessEntities
 
-    ''' <summary>
-    ''' A clinic as the clinic screen edits it. Every property raises PropertyChanged, so an edit
-    ''' on the screen reaches the binding source as ItemChanged. The fields the screen marks
-    ''' required carry a required-value validator with the screen's label.
-    ''' </summary>
     Public Class cClinic
         Inherits EntityBase
 
@@ -50,10 +45,6 @@ Namespace [Interface].BusinessEntities
         Public Sub New()
         End Sub
 
-        ''' <summary>
-        ''' A new clinic: a new ID, its agency may be chosen, no families yet, and phone and fax
-        ''' start with the default area code.
-        ''' </summary>
         Public Sub New(ByVal isNew As Boolean, ByVal defaultAreaCode As String)
             Me.isNew = isNew
             _id = Guid.NewGuid()
@@ -378,9 +369,6 @@ Namespace [Interface].BusinessEntities
             End Set
         End Property
 
-        ''' <summary>
-        ''' The effective date as the date picker edits it; setting it sets StatusEffectiveDt.
-        ''' </summary>
         <RequiredValueValidator("Effective Date")> _
         Public Property StatusEffectiveDtDate() As Date
             Get
@@ -391,9 +379,6 @@ Namespace [Interface].BusinessEntities
             End Set
         End Property
 
-        ''' <summary>
-        ''' The end date as the date picker edits it; setting it sets StatusEndDt.
-        ''' </summary>
         Public Property StatusEndDtDate() As Date?
             Get
                 If StatusEndDt.HasValue Then Return StatusEndDt.Value.Date
@@ -408,10 +393,7 @@ Namespace [Interface].BusinessEntities
             End Set
         End Property
 
-        ''' <summary>
-        ''' A phone or fax box that was cleared gives back its empty mask, such as "(   )    -":
-        ''' a number without digits is stored as empty.
-        ''' </summary>
+        ' A cleared mask box gives back "(   )    -"; a number without digits is stored as empty.
         Private Shared Function NumberOrEmpty(ByVal value As String) As String
             If value Is Nothing OrElse Not value.Any(AddressOf Char.IsDigit) Then Return String.Empty
             Return value

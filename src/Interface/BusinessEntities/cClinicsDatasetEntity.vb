@@ -2,16 +2,10 @@ Imports TALMEBEX.Infrastructure.Interface.BusinessEntities
 
 Namespace [Interface].BusinessEntities
 
-    ''' <summary>
-    ''' The clinics the screen works on, each with its family-clinic rows.
-    ''' </summary>
     Public Class cClinicsDatasetEntity
 
         Public Property cClinicList As New ClientList(Of cClinic)
 
-        ''' <summary>
-        ''' True when a clinic or one of its family-clinic rows is new or changed.
-        ''' </summary>
         Public Function CheckIfSaveNeeded() As Boolean
             For Each clinic As cClinic In cClinicList
                 If clinic.isNew OrElse clinic.isChanged Then Return True

@@ -2,10 +2,6 @@ Imports TALMEBEX.Infrastructure.Interface.BusinessEntities
 
 Namespace [Interface].BusinessEntities
 
-    ''' <summary>
-    ''' One family's assignment to a clinic, from EffectiveDt until EndDt (open while EndDt is
-    ''' empty). Dates are shown in local time; the AsSaved values keep what the server stored.
-    ''' </summary>
     Public Class cFamilyClinic
         Inherits EntityBase
 
