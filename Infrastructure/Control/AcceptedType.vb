@@ -1,8 +1,5 @@
 Namespace Control
 
-    ''' <summary>
-    ''' The characters an input control accepts.
-    ''' </summary>
     Public Enum AcceptedType
         None
         AllCharacters

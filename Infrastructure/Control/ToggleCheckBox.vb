@@ -1,18 +1,9 @@
 Namespace Control
 
-    ''' <summary>
-    ''' A check box that can be made read-only: it then ignores the user's clicks.
-    ''' </summary>
     Public Class ToggleCheckBox
         Inherits CheckBox
 
         Private _readOnly As Boolean
-        Private _activeControl As Boolean
-        Private _allowNull As Boolean
-        Private _childControl As System.Windows.Forms.Control
-        Private _controlName As String
-        Private _isReadOnly As Boolean
-        Private _reverse As Boolean
 
         Public Property [ReadOnly]() As Boolean
             Get
@@ -24,10 +15,7 @@ Namespace Control
             End Set
         End Property
 
-        ''' <summary>
-        ''' The check state as the bound Boolean value: True checked, False unchecked, Nothing
-        ''' indeterminate. A binding to CheckState thus reads and writes a Boolean property.
-        ''' </summary>
+        ' Bound as a Boolean (a Mono workaround): True checked, False unchecked, Nothing indeterminate.
         Public Shadows Property CheckState() As Object
             Get
                 If MyBase.CheckState = System.Windows.Forms.CheckState.Indeterminate Then Return Nothing
@@ -44,59 +32,17 @@ Namespace Control
             End Set
         End Property
 
-        Public Property ActiveControl() As Boolean
-            Get
-                Return _activeControl
-            End Get
-            Set(ByVal value As Boolean)
-                _activeControl = value
-            End Set
-        End Property
+        Public Property ActiveControl As Boolean
 
-        Public Property AllowNull() As Boolean
-            Get
-                Return _allowNull
-            End Get
-            Set(ByVal value As Boolean)
-                _allowNull = value
-            End Set
-        End Property
+        Public Property AllowNull As Boolean
 
-        Public Property ChildControl() As System.Windows.Forms.Control
-            Get
-                Return _childControl
-            End Get
-            Set(ByVal value As System.Windows.Forms.Control)
-                _childControl = value
-            End Set
-        End Property
+        Public Property ChildControl As System.Windows.Forms.Control
 
-        Public Property ControlName() As String
-            Get
-                Return _controlName
-            End Get
-            Set(ByVal value As String)
-                _controlName = value
-            End Set
-        End Property
+        Public Property ControlName As String
 
-        Public Property IsReadOnly() As Boolean
-            Get
-                Return _isReadOnly
-            End Get
-            Set(ByVal value As Boolean)
-                _isReadOnly = value
-            End Set
-        End Property
+        Public Property IsReadOnly As Boolean
 
-        Public Property Reverse() As Boolean
-            Get
-                Return _reverse
-            End Get
-            Set(ByVal value As Boolean)
-                _reverse = value
-            End Set
-        End Property
+        Public Property Reverse As Boolean
 
     End Class
 

@@ -1,18 +1,11 @@
 Namespace Control
 
-    ''' <summary>
-    ''' Gives the controls of a screen extra settings: required labels are marked, and text
-    ''' boxes can be limited to digits or to a number of digits.
-    ''' </summary>
     <ProvideProperty("Required", GetType(System.Windows.Forms.Control))>
     Public Class WICExtender
         Inherits Component
         Implements IExtenderProvider
 
-        Private ReadOnly _requiredFonts As New Dictionary(Of System.Windows.Forms.Control, Font)
-        Private ReadOnly _requiredColors As New Dictionary(Of System.Windows.Forms.Control, Color)
-        Private ReadOnly _neverResize As New Dictionary(Of System.Windows.Forms.Control, Boolean)
-        Private ReadOnly _canBeNegative As New Dictionary(Of System.Windows.Forms.Control, Boolean)
+        Private ReadOnly _required As New Dictionary(Of System.Windows.Forms.Control, (Font As Font, ForeColor As Color))
         Private ReadOnly _integerLengths As New Dictionary(Of System.Windows.Forms.Control, Byte)
         Private ReadOnly _valueTypes As New Dictionary(Of System.Windows.Forms.Control, AcceptedType)
         Private ReadOnly _hookedTextBoxes As New List(Of TextBox)
@@ -28,56 +21,40 @@ Namespace Control
             Return TypeOf extendee Is System.Windows.Forms.Control
         End Function
 
-        ''' <summary>
-        ''' Marks a control (a field's label) as required: bold and dark red. Unmarking restores
-        ''' its font and colour.
-        ''' </summary>
         Public Sub SetRequired(ByVal ctl As System.Windows.Forms.Control, ByVal value As Boolean)
-            If value = _requiredFonts.ContainsKey(ctl) Then Return
+            If value = _required.ContainsKey(ctl) Then Return
             If value Then
-                _requiredFonts.Add(ctl, ctl.Font)
-                _requiredColors.Add(ctl, ctl.ForeColor)
+                _required.Add(ctl, (ctl.Font, ctl.ForeColor))
                 ctl.Font = New Font(ctl.Font, ctl.Font.Style Or FontStyle.Bold)
                 ctl.ForeColor = Color.DarkRed
             Else
-                ctl.Font = _requiredFonts(ctl)
-                ctl.ForeColor = _requiredColors(ctl)
-                _requiredFonts.Remove(ctl)
-                _requiredColors.Remove(ctl)
+                ctl.Font = _required(ctl).Font
+                ctl.ForeColor = _required(ctl).ForeColor
+                _required.Remove(ctl)
             End If
         End Sub
 
         Public Function GetRequired(ByVal ctl As System.Windows.Forms.Control) As Boolean
-            Return _requiredFonts.ContainsKey(ctl)
+            Return _required.ContainsKey(ctl)
         End Function
 
+        ' Called by the designer code; these two settings have no effect here.
         Public Sub SetNeverResize(ByVal ctl As System.Windows.Forms.Control, ByVal value As Boolean)
-            _neverResize(ctl) = value
         End Sub
 
         Public Sub SetCanBeNegative(ByVal ctl As System.Windows.Forms.Control, ByVal value As Boolean)
-            _canBeNegative(ctl) = value
         End Sub
 
-        ''' <summary>
-        ''' Limits a text box to that many digits when the length is above 0.
-        ''' </summary>
         Public Sub SetIntegerLength(ByVal ctl As System.Windows.Forms.Control, ByVal value As Byte)
             _integerLengths(ctl) = value
             HookTextBox(ctl)
         End Sub
 
-        ''' <summary>
-        ''' With OnlyNumbers, a text box accepts only digits and control keys when typing.
-        ''' </summary>
         Public Sub SetValueType(ByVal ctl As System.Windows.Forms.Control, ByVal value As AcceptedType)
             _valueTypes(ctl) = value
             HookTextBox(ctl)
         End Sub
 
-        ''' <summary>
-        ''' Detaches the handlers added to the text boxes.
-        ''' </summary>
         Public Sub CleanUp()
             For Each box As TextBox In _hookedTextBoxes
                 RemoveHandler box.KeyPress, AddressOf OnTextBoxKeyPress

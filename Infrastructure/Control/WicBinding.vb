@@ -1,8 +1,5 @@
 Namespace Control
 
-    ''' <summary>
-    ''' The binding the screens use between a control property and a data member.
-    ''' </summary>
     Public Class WicBinding
         Inherits Binding
 

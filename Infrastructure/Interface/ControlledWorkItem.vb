@@ -2,10 +2,6 @@ Imports Microsoft.Practices.CompositeUI
 
 Namespace [Interface]
 
-    ''' <summary>
-    ''' A WorkItem that makes its controller once it is built, so the controller gets this
-    ''' WorkItem injected and receives its topics.
-    ''' </summary>
     Public Class ControlledWorkItem(Of TController)
         Inherits WorkItem
 
@@ -18,7 +14,6 @@ Namespace [Interface]
         End Property
 
         Protected Overrides Sub OnBuiltUp()
-            MyBase.OnBuiltUp()
             _controller = Items.AddNew(Of TController)()
         End Sub
 

@@ -2,10 +2,6 @@ Imports Microsoft.Practices.EnterpriseLibrary.Validation
 
 Namespace [Interface]
 
-    ''' <summary>
-    ''' Declares that an entity property must hold a value; the label names the field in the
-    ''' message.
-    ''' </summary>
     <AttributeUsage(AttributeTargets.Property Or AttributeTargets.Field, AllowMultiple:=False)>
     Public Class RequiredValueValidatorAttribute
         Inherits ValidatorAttribute
@@ -16,7 +12,7 @@ Namespace [Interface]
             _label = label
         End Sub
 
-        Protected Overrides Function DoCreateValidator(ByVal targetType As Type) As Validator
+        Public Overrides Function CreateValidator(ByVal targetType As Type) As Validator
             Return New RequiredValueValidator(_label)
         End Function
 

@@ -1,9 +1,5 @@
 Namespace Layout
 
-    ''' <summary>
-    ''' Base of the small popups: the modified date and user labels and a status line at the
-    ''' bottom.
-    ''' </summary>
     Public Class BaseClass_Simple_Popup
         Inherits Form
 
@@ -12,20 +8,15 @@ Namespace Layout
         Protected Friend WithEvents lblBaseStatus As Label
 
         Public Sub New()
-            lblModifiedDate = New Label()
-            lblModifiedDate.Name = "lblModifiedDate"
-            lblModifiedDate.AutoSize = True
-
-            lblModifiedUser = New Label()
-            lblModifiedUser.Name = "lblModifiedUser"
-            lblModifiedUser.AutoSize = True
-
-            lblBaseStatus = New Label()
-            lblBaseStatus.Name = "lblBaseStatus"
-            lblBaseStatus.Dock = DockStyle.Bottom
-            lblBaseStatus.Height = 20
-            lblBaseStatus.TextAlign = ContentAlignment.MiddleLeft
-            lblBaseStatus.UseMnemonic = False
+            lblModifiedDate = New Label With {.Name = "lblModifiedDate", .AutoSize = True}
+            lblModifiedUser = New Label With {.Name = "lblModifiedUser", .AutoSize = True}
+            lblBaseStatus = New Label With {
+                .Name = "lblBaseStatus",
+                .Dock = DockStyle.Bottom,
+                .Height = 20,
+                .TextAlign = ContentAlignment.MiddleLeft,
+                .UseMnemonic = False
+            }
 
             Controls.Add(lblModifiedDate)
             Controls.Add(lblModifiedUser)

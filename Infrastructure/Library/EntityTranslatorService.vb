@@ -2,10 +2,6 @@ Imports TALMEBEX.Infrastructure.Interface.Services
 
 Namespace Library
 
-    ''' <summary>
-    ''' Translates with the first registered translator that can translate the source's type
-    ''' into the target type.
-    ''' </summary>
     Public Class EntityTranslatorService
         Implements IEntityTranslatorService
 
@@ -16,16 +12,11 @@ Namespace Library
         End Sub
 
         Public Function Translate(Of T)(ByVal source As Object) As T Implements IEntityTranslatorService.Translate
-            Return CType(Translate(GetType(T), source), T)
-        End Function
-
-        Public Function Translate(ByVal targetType As Type, ByVal source As Object) As Object Implements IEntityTranslatorService.Translate
             If source Is Nothing Then Return Nothing
             Dim sourceType As Type = source.GetType()
-            For Each translator As IEntityTranslator In _translators
-                If translator.CanTranslate(targetType, sourceType) Then Return translator.Translate(Me, targetType, source)
-            Next
-            Throw New InvalidOperationException(String.Format("No entity translator is registered to translate {0} into {1}.", sourceType.FullName, targetType.FullName))
+            Dim translator As IEntityTranslator = _translators.FirstOrDefault(Function(x) x.CanTranslate(GetType(T), sourceType))
+            If translator Is Nothing Then Throw New InvalidOperationException(String.Format("No entity translator is registered to translate {0} into {1}.", sourceType.FullName, GetType(T).FullName))
+            Return CType(translator.Translate(Me, GetType(T), source), T)
         End Function
 
     End Class

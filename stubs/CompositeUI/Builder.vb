@@ -6,14 +6,10 @@ Namespace Microsoft.Practices.CompositeUI
 
     Friend NotInheritable Class Builder
 
-        ' Calls the chosen constructor with its parameters resolved from the WorkItem.
         Friend Shared Function CreateInstance(itemType As Type, workItem As WorkItem) As Object
-            Dim ctor As ConstructorInfo = ChooseConstructor(itemType)
-            Dim parameters As ParameterInfo() = ctor.GetParameters()
-            Dim args(parameters.Length - 1) As Object
-            For i As Integer = 0 To parameters.Length - 1
-                args(i) = Resolve(parameters(i), parameters(i).ParameterType, workItem)
-            Next
+            Dim ctors As ConstructorInfo() = itemType.GetConstructors()
+            Dim ctor As ConstructorInfo = If(ctors.FirstOrDefault(Function(c) c.IsDefined(GetType(InjectionConstructorAttribute), True)), ctors.Single())
+            Dim args As Object() = ctor.GetParameters().Select(Function(p) Resolve(p, p.ParameterType, workItem)).ToArray()
             Try
                 Return ctor.Invoke(args)
             Catch ex As TargetInvocationException
@@ -22,7 +18,6 @@ Namespace Microsoft.Practices.CompositeUI
             End Try
         End Function
 
-        ' Sets the public settable properties marked ServiceDependency or CreateNew.
         Friend Shared Sub InjectProperties(item As Object, workItem As WorkItem)
             For Each prop As PropertyInfo In item.GetType().GetProperties(BindingFlags.Public Or BindingFlags.Instance)
                 If prop.GetSetMethod() Is Nothing Then Continue For
@@ -36,15 +31,6 @@ Namespace Microsoft.Practices.CompositeUI
                 End Try
             Next
         End Sub
-
-        Private Shared Function ChooseConstructor(itemType As Type) As ConstructorInfo
-            Dim ctors As ConstructorInfo() = itemType.GetConstructors()
-            For Each ctor As ConstructorInfo In ctors
-                If ctor.IsDefined(GetType(InjectionConstructorAttribute), True) Then Return ctor
-            Next
-            If ctors.Length = 1 Then Return ctors(0)
-            Return itemType.GetConstructor(Type.EmptyTypes)
-        End Function
 
         Private Shared Function Resolve(member As ICustomAttributeProvider, valueType As Type, workItem As WorkItem) As Object
             If member.IsDefined(GetType(ServiceDependencyAttribute), True) Then

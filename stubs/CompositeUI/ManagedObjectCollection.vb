@@ -2,7 +2,6 @@
 Namespace Microsoft.Practices.CompositeUI
 
     Public Class ManagedObjectCollection(Of TItem)
-        Implements IEnumerable(Of TItem)
 
         Private ReadOnly _workItem As WorkItem
         Private ReadOnly _items As New Dictionary(Of String, TItem)
@@ -10,12 +9,6 @@ Namespace Microsoft.Practices.CompositeUI
         Friend Sub New(workItem As WorkItem)
             _workItem = workItem
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _items.Count
-            End Get
-        End Property
 
         Default Public ReadOnly Property Item(id As String) As TItem
             Get
@@ -25,31 +18,19 @@ Namespace Microsoft.Practices.CompositeUI
             End Get
         End Property
 
-        Public Function AddNew(Of T As TItem)() As T
-            Return AddNew(Of T)(Nothing)
-        End Function
-
-        Public Function AddNew(Of T As TItem)(id As String) As T
+        Public Function AddNew(Of T As TItem)(Optional id As String = Nothing) As T
             Return DirectCast(AddNewOfType(GetType(T), id), T)
         End Function
 
-        ' Builds an object of the given type for this WorkItem and stores it; a child WorkItem gets its Parent first.
         Friend Function AddNewOfType(itemType As Type, id As String) As Object
             Dim item As Object = Builder.CreateInstance(itemType, _workItem)
-            Dim child As WorkItem = Nothing
-            If GetType(TItem) Is GetType(WorkItem) Then
-                child = DirectCast(item, WorkItem)
-                child.SetParent(_workItem)
-            End If
+            Dim child As WorkItem = TryCast(item, WorkItem)
+            If child IsNot Nothing Then child.Parent = _workItem
             Builder.InjectProperties(item, _workItem)
             Store(DirectCast(item, TItem), id)
             If child IsNot Nothing Then child.NotifyBuiltUp()
             Return item
         End Function
-
-        Public Sub Add(item As TItem)
-            Add(item, Nothing)
-        End Sub
 
         Public Sub Add(item As TItem, id As String)
             Builder.InjectProperties(item, _workItem)
@@ -71,18 +52,9 @@ Namespace Microsoft.Practices.CompositeUI
         End Sub
 
         Private Sub Store(item As TItem, id As String)
-            If id Is Nothing Then id = Guid.NewGuid().ToString()
-            _items.Add(id, item)
+            _items.Add(If(id, Guid.NewGuid().ToString()), item)
             _workItem.Broker.Wire(item)
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator(Of TItem) Implements IEnumerable(Of TItem).GetEnumerator
-            Return _items.Values.GetEnumerator()
-        End Function
-
-        Private Function GetEnumeratorUntyped() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
-        End Function
 
     End Class
 

@@ -13,18 +13,10 @@ Namespace Microsoft.Practices.CompositeUI
         End Sub
 
         Public Sub Add(Of TService)(instance As TService)
-            Add(GetType(TService), instance)
+            _services.Add(GetType(TService), instance)
         End Sub
 
-        Public Sub Add(serviceType As Type, instance As Object)
-            _services.Add(serviceType, instance)
-        End Sub
-
-        Public Function [Get](Of TService)() As TService
-            Return [Get](Of TService)(False)
-        End Function
-
-        Public Function [Get](Of TService)(ensureExists As Boolean) As TService
+        Public Function [Get](Of TService)(Optional ensureExists As Boolean = False) As TService
             Return DirectCast([Get](GetType(TService), ensureExists), TService)
         End Function
 

@@ -16,10 +16,6 @@ Namespace Microsoft.Practices.CompositeUI
             End Set
         End Property
 
-        Public Sub Remove(key As String)
-            _values.Remove(key)
-        End Sub
-
     End Class
 
 End Namespace

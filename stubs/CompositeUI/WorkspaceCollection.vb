@@ -21,20 +21,14 @@ Namespace Microsoft.Practices.CompositeUI
             Get
                 Dim workspace As IWorkspace = Nothing
                 If _workspaces.TryGetValue(name, workspace) Then Return workspace
-                If _workItem.Parent Is Nothing Then Return Nothing
-                Return _workItem.Parent.Workspaces(name)
+                Return _workItem.Parent?.Workspaces(name)
             End Get
         End Property
 
-        Public Iterator Function GetEnumerator() As IEnumerator(Of IWorkspace) Implements IEnumerable(Of IWorkspace).GetEnumerator
-            For Each workspace As IWorkspace In _workspaces.Values
-                Yield workspace
-            Next
-            If _workItem.Parent IsNot Nothing Then
-                For Each workspace As IWorkspace In _workItem.Parent.Workspaces
-                    Yield workspace
-                Next
-            End If
+        Public Function GetEnumerator() As IEnumerator(Of IWorkspace) Implements IEnumerable(Of IWorkspace).GetEnumerator
+            Dim all As IEnumerable(Of IWorkspace) = _workspaces.Values
+            If _workItem.Parent IsNot Nothing Then all = all.Concat(_workItem.Parent.Workspaces)
+            Return all.GetEnumerator()
         End Function
 
         Private Function GetEnumeratorUntyped() As IEnumerator Implements IEnumerable.GetEnumerator

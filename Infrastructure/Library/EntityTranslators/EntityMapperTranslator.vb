@@ -2,14 +2,8 @@ Imports TALMEBEX.Infrastructure.Interface.Services
 
 Namespace Library.EntityTranslators
 
-    ''' <summary>
-    ''' Base of a translator between a client (business) entity and a service entity, both ways.
-    ''' </summary>
     Public MustInherit Class EntityMapperTranslator(Of TBusinessEntity, TServiceEntity)
         Implements IEntityTranslator
-
-        Public Sub New()
-        End Sub
 
         Public Function CanTranslate(ByVal targetType As Type, ByVal sourceType As Type) As Boolean Implements IEntityTranslator.CanTranslate
             Return (targetType Is GetType(TBusinessEntity) AndAlso sourceType Is GetType(TServiceEntity)) OrElse

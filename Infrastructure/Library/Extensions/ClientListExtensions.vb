@@ -5,10 +5,7 @@ Namespace Library.Extensions
 
     Public Module ClientListExtensions
 
-        ''' <summary>
-        ''' Adds to result each item whose properties named by the criteria keys all equal the
-        ''' criteria values (loose equality: a Short and an Integer of the same value match).
-        ''' </summary>
+        ' Adds the items whose named properties equal the criteria values; "<>" is loose, so a Short matches an Integer.
         <Extension()>
         Public Sub FindIntheList(Of T)(ByVal list As ClientList(Of T), ByVal criteria As Hashtable, ByVal result As ClientList(Of T))
             For Each item As T In list

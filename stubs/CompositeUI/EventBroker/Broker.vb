@@ -4,7 +4,6 @@ Imports System.Runtime.ExceptionServices
 
 Namespace Microsoft.Practices.CompositeUI.EventBroker
 
-    ' Connects publishing events to subscribing methods by topic name.
     Friend Class Broker
 
         Private ReadOnly _topics As New Dictionary(Of String, Topic)
@@ -53,10 +52,7 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
         End Sub
 
         Private Function Find(item As Object) As Registration
-            For Each registration As Registration In _registrations
-                If registration.Item Is item Then Return registration
-            Next
-            Return Nothing
+            Return _registrations.FirstOrDefault(Function(r) r.Item Is item)
         End Function
 
         Private Function GetTopic(name As String) As Topic
@@ -70,7 +66,6 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
 
     End Class
 
-    ' One topic: its Fire method is the handler added to every publishing event.
     Friend Class Topic
 
         Friend ReadOnly Subscribers As New List(Of Subscriber)
@@ -106,7 +101,6 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
 
     End Class
 
-    ' What wiring one object added, so that unwiring can take it away again.
     Friend Class Registration
 
         Friend ReadOnly Item As Object

@@ -5,17 +5,11 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
     Public Class EventSubscriptionAttribute
         Inherits Attribute
 
-        Private ReadOnly _topic As String
-
         Public Sub New(topic As String)
-            _topic = topic
+            Me.Topic = topic
         End Sub
 
         Public ReadOnly Property Topic As String
-            Get
-                Return _topic
-            End Get
-        End Property
 
         Public Property Thread As ThreadOption
 

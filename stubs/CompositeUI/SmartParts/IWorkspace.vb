@@ -4,7 +4,6 @@ Imports System.Collections.ObjectModel
 Namespace Microsoft.Practices.CompositeUI.SmartParts
 
     Public Interface IWorkspace
-        Sub Show(smartPart As Object)
         Sub Show(smartPart As Object, smartPartInfo As ISmartPartInfo)
         Sub Close(smartPart As Object)
         ReadOnly Property SmartParts As ReadOnlyCollection(Of Object)

@@ -18,8 +18,7 @@ Namespace Microsoft.Practices.CompositeUI.UIElements
             Get
                 Dim site As UIExtensionSite = Nothing
                 If _sites.TryGetValue(siteName, site) Then Return site
-                If _workItem.Parent Is Nothing Then Return Nothing
-                Return _workItem.Parent.UIExtensionSites(siteName)
+                Return _workItem.Parent?.UIExtensionSites(siteName)
             End Get
         End Property
 

@@ -8,8 +8,7 @@ Namespace Microsoft.Practices.EnterpriseLibrary.Validation
             If target Is Nothing Then Return results
             For Each prop As PropertyInfo In GetType(T).GetProperties(BindingFlags.Public Or BindingFlags.Instance)
                 For Each attr As ValidatorAttribute In prop.GetCustomAttributes(GetType(ValidatorAttribute), True)
-                    Dim validator As Validator = attr.CreateValidator(GetType(T))
-                    validator.Validate(prop.GetValue(target, Nothing), target, prop.Name, results)
+                    attr.CreateValidator(GetType(T)).Validate(prop.GetValue(target, Nothing), target, prop.Name, results)
                 Next
             Next
             Return results

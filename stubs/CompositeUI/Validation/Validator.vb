@@ -3,20 +3,7 @@ Namespace Microsoft.Practices.EnterpriseLibrary.Validation
 
     Public MustInherit Class Validator
 
-        Protected Sub New(messageTemplate As String, tag As String)
-            Me.MessageTemplate = messageTemplate
-            Me.Tag = tag
-        End Sub
-
-        Public Property MessageTemplate As String
-
-        Public Property Tag As String
-
-        Public Sub Validate(objectToValidate As Object, currentTarget As Object, key As String, validationResults As ValidationResults)
-            DoValidate(objectToValidate, currentTarget, key, validationResults)
-        End Sub
-
-        Protected MustOverride Sub DoValidate(objectToValidate As Object, currentTarget As Object, key As String, validationResults As ValidationResults)
+        Public MustOverride Sub Validate(objectToValidate As Object, currentTarget As Object, key As String, validationResults As ValidationResults)
 
     End Class
 

@@ -5,11 +5,7 @@ Namespace Microsoft.Practices.EnterpriseLibrary.Validation
     Public MustInherit Class ValidatorAttribute
         Inherits Attribute
 
-        Public Function CreateValidator(targetType As Type) As Validator
-            Return DoCreateValidator(targetType)
-        End Function
-
-        Protected MustOverride Function DoCreateValidator(targetType As Type) As Validator
+        Public MustOverride Function CreateValidator(targetType As Type) As Validator
 
     End Class
 

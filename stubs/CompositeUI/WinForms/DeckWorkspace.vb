@@ -8,7 +8,6 @@ Namespace Microsoft.Practices.CompositeUI.WinForms
         Inherits Panel
         Implements IWorkspace
 
-        ' Shown smart parts, the topmost last.
         Private ReadOnly _smartParts As New List(Of Object)
 
         Public ReadOnly Property SmartParts As ReadOnlyCollection(Of Object) Implements IWorkspace.SmartParts
@@ -16,10 +15,6 @@ Namespace Microsoft.Practices.CompositeUI.WinForms
                 Return _smartParts.AsReadOnly()
             End Get
         End Property
-
-        Public Overloads Sub Show(smartPart As Object) Implements IWorkspace.Show
-            Show(smartPart, New SmartPartInfo())
-        End Sub
 
         Public Overloads Sub Show(smartPart As Object, smartPartInfo As ISmartPartInfo) Implements IWorkspace.Show
             Dim control As Control = DirectCast(smartPart, Control)
@@ -40,7 +35,7 @@ Namespace Microsoft.Practices.CompositeUI.WinForms
             Controls.Remove(DirectCast(smartPart, Control))
             _smartParts.Remove(smartPart)
             If _smartParts.Count > 0 Then
-                Dim top As Control = DirectCast(_smartParts(_smartParts.Count - 1), Control)
+                Dim top As Control = DirectCast(_smartParts.Last(), Control)
                 top.Visible = True
                 top.BringToFront()
             End If

@@ -8,12 +8,7 @@ Namespace Microsoft.Practices.CompositeUI.WinForms
         Implements IWorkspace
 
         Private ReadOnly _owner As IWin32Window
-        Private ReadOnly _smartParts As New List(Of Object)
         Private ReadOnly _windows As New Dictionary(Of Object, Form)
-
-        Public Sub New()
-            Me.New(Nothing)
-        End Sub
 
         Public Sub New(owner As IWin32Window)
             _owner = owner
@@ -21,17 +16,11 @@ Namespace Microsoft.Practices.CompositeUI.WinForms
 
         Public ReadOnly Property SmartParts As ReadOnlyCollection(Of Object) Implements IWorkspace.SmartParts
             Get
-                Return _smartParts.AsReadOnly()
+                Return _windows.Keys.ToList().AsReadOnly()
             End Get
         End Property
 
-        Public Sub Show(smartPart As Object) Implements IWorkspace.Show
-            Show(smartPart, New SmartPartInfo())
-        End Sub
-
-        ' Returns only when the dialog window of the smart part has closed. A Form is itself the
-        ' window (a form inside another form would be disabled while its host is modal); any
-        ' other control gets a window of its own.
+        ' A Form is itself the dialog: a form inside another form would be disabled while its host is modal.
         Public Sub Show(smartPart As Object, smartPartInfo As ISmartPartInfo) Implements IWorkspace.Show
             Dim window As Form = TryCast(smartPart, Form)
             If window Is Nothing Then
@@ -48,11 +37,9 @@ Namespace Microsoft.Practices.CompositeUI.WinForms
             window.MinimizeBox = False
             window.MaximizeBox = False
             window.ShowInTaskbar = False
-            _smartParts.Add(smartPart)
             _windows.Add(smartPart, window)
             window.ShowDialog(_owner)
             _windows.Remove(smartPart)
-            _smartParts.Remove(smartPart)
         End Sub
 
         Public Sub Close(smartPart As Object) Implements IWorkspace.Close
