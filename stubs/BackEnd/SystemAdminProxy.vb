@@ -1,42 +1,118 @@
-' Stand-in for the program's back end (the other modules' services and the system-administration
-' server), which cannot be had here: the proxy to the system-administration server, over the
-' in-memory store.
+' Stand-in for the program's back end: the system-administration server's business objects and proxy.
 
 Imports TALMEBEX.BackEnd
 Imports TALMEBEX.Services.SystemAdministration.BusinessObjects
 
+Namespace TALMEBEX.Services.SystemAdministration.BusinessObjects
+
+    Public Class Clinic
+        Public Property isNew As Boolean
+        Public Property isChanged As Boolean
+        Public Property ID As Guid
+        Public Property FFClinicID As Integer
+        Public Property Name As String
+        Public Property LA_ID As Guid
+        Public Property FFLocalAgencyID As Short
+        Public Property PhysicalStreetAddrLine1 As String
+        Public Property PhysicalStreetAddrLine2 As String
+        Public Property PhysicalSuite As String
+        Public Property PhysicalCity As String
+        Public Property PhysicalState As String
+        Public Property PhysicalCountyNm As String
+        Public Property PhysicalZipCode As String
+        Public Property PhysicalZipPlus4 As String
+        Public Property AttentionNm As String
+        Public Property PhoneNumber As String
+        Public Property PhoneExt As String
+        Public Property FaxNumber As String
+        Public Property EmailAddress As String
+        Public Property AltitudeCd As String
+        Public Property ScalesUsedCd As String
+        Public Property ScheduleIntervalNr As Short
+        Public Property DisconnectedClinicIn As Boolean
+        Public Property InventoryPointIn As Boolean
+        Public Property SeparateSnapshotIn As Boolean
+        Public Property AutoDialerIn As Boolean
+        Public Property ADMissedApptIn As Boolean
+        Public Property ADFutureApptIn As Boolean
+        Public Property ADDaysNr As Short?
+        Public Property NDTInstanceNm As String
+        Public Property NDTComputerNm As String
+        Public Property StatusEffectiveDt As Date
+        Public Property StatusEndDt As Date?
+        Public Property EBTStartDt As Date?
+        Public Property InsertStfpID As Guid
+        Public Property InsertDt As Date
+        Public Property ModifyStfpID As Guid
+        Public Property ModifyDt As Date
+
+        Friend Function Copy() As Clinic
+            Dim result As Clinic = DirectCast(MemberwiseClone(), Clinic)
+            With result
+                .isNew = False
+                .isChanged = False
+                .StatusEffectiveDt = StatusEffectiveDt.ToUniversalTime()
+                .StatusEndDt = StatusEndDt?.ToUniversalTime()
+                .EBTStartDt = EBTStartDt?.ToUniversalTime()
+                .InsertDt = InsertDt.ToUniversalTime()
+                .ModifyDt = ModifyDt.ToUniversalTime()
+            End With
+            Return result
+        End Function
+    End Class
+
+    Public Class FamilyClinic
+        Public Property isNew As Boolean
+        Public Property isChanged As Boolean
+        Public Property ID As Guid
+        Public Property Cln_ID As Guid
+        Public Property BFam_ID As Guid
+        Public Property InsertStfpID As Guid
+        Public Property InsertDt As Date
+        Public Property ModifyStfpID As Guid
+        Public Property ModifyDt As Date
+        Public Property EffectiveDt As Date
+        Public Property EndDt As Date?
+
+        Friend Function Copy() As FamilyClinic
+            Dim result As FamilyClinic = DirectCast(MemberwiseClone(), FamilyClinic)
+            With result
+                .isNew = False
+                .isChanged = False
+                .InsertDt = InsertDt.ToUniversalTime()
+                .ModifyDt = ModifyDt.ToUniversalTime()
+                .EffectiveDt = EffectiveDt.ToUniversalTime()
+                .EndDt = EndDt?.ToUniversalTime()
+            End With
+            Return result
+        End Function
+    End Class
+
+    Public Class ClinicsDatasetEntity
+        Public Property Clinics As New List(Of Clinic)()
+        Public Property FamilyClinics As New List(Of FamilyClinic)()
+    End Class
+
+End Namespace
+
 Namespace TALMEBEX.SystemAdminProxyService
 
     Public Interface ISystemAdminProxyService
-        Function GetClinics(ByVal clinicID As Guid) As ClinicsDatasetEntity
+        Function GetClinics(clinicID As Guid) As ClinicsDatasetEntity
         Function GetNewClinics() As ClinicsDatasetEntity
-        Function SaveClinics(ByVal id As Guid, ByVal dataset As ClinicsDatasetEntity) As ClinicsDatasetEntity
-        Sub TransferFamily(ByVal oldClinicID As Guid, ByVal newClinicID As Guid, ByVal stfpID As Guid)
+        Function SaveClinics(id As Guid, dataset As ClinicsDatasetEntity) As ClinicsDatasetEntity
+        Sub TransferFamily(oldClinicID As Guid, newClinicID As Guid, stfpID As Guid)
     End Interface
 
-    ''' <summary>
-    ''' Reads and writes clinics and family-clinic rows in the shared store. What it returns are
-    ''' copies, never the stored rows.
-    ''' </summary>
     Public Class SystemAdminProxy
         Implements ISystemAdminProxyService
 
-        ''' <summary>
-        ''' The clinic with its open family-clinic rows; an empty dataset when no clinic has this ID.
-        ''' </summary>
-        Public Function GetClinics(ByVal clinicID As Guid) As ClinicsDatasetEntity Implements ISystemAdminProxyService.GetClinics
+        Public Function GetClinics(clinicID As Guid) As ClinicsDatasetEntity Implements ISystemAdminProxyService.GetClinics
             Dim result As New ClinicsDatasetEntity()
-            Dim nowUtc As Date = Date.UtcNow
-            For Each clinic As Clinic In BackEndStore.Clinics
-                If clinic.ID = clinicID Then
-                    result.Clinics.Add(CopyClinic(clinic))
-                    For Each family As FamilyClinic In BackEndStore.FamilyClinics
-                        If family.Cln_ID = clinicID AndAlso IsOpen(family, nowUtc) Then
-                            result.FamilyClinics.Add(CopyFamilyClinic(family))
-                        End If
-                    Next
-                End If
-            Next
+            result.Clinics.AddRange(BackEndStore.Clinics.Where(Function(clinic) clinic.ID = clinicID).Select(Function(clinic) clinic.Copy()))
+            If result.Clinics.Count > 0 Then
+                result.FamilyClinics.AddRange(OpenFamilies(clinicID).Select(Function(family) family.Copy()))
+            End If
             Return result
         End Function
 
@@ -44,105 +120,46 @@ Namespace TALMEBEX.SystemAdminProxyService
             Return New ClinicsDatasetEntity()
         End Function
 
-        ''' <summary>
-        ''' Inserts the rows flagged isNew, replaces the stored rows flagged isChanged and ignores
-        ''' the rest, then returns the clinic with this ID as GetClinics does.
-        ''' </summary>
-        Public Function SaveClinics(ByVal id As Guid, ByVal dataset As ClinicsDatasetEntity) As ClinicsDatasetEntity Implements ISystemAdminProxyService.SaveClinics
+        Public Function SaveClinics(id As Guid, dataset As ClinicsDatasetEntity) As ClinicsDatasetEntity Implements ISystemAdminProxyService.SaveClinics
             For Each clinic As Clinic In dataset.Clinics
+                Dim index As Integer = BackEndStore.Clinics.FindIndex(Function(stored) stored.ID = clinic.ID)
                 If clinic.isNew Then
-                    BackEndStore.Clinics.Add(CopyClinic(clinic))
-                ElseIf clinic.isChanged Then
-                    Dim index As Integer = BackEndStore.Clinics.FindIndex(Function(stored As Clinic) stored.ID = clinic.ID)
-                    If index >= 0 Then
-                        BackEndStore.Clinics(index) = CopyClinic(clinic)
-                    End If
+                    BackEndStore.Clinics.Add(clinic.Copy())
+                ElseIf clinic.isChanged AndAlso index >= 0 Then
+                    BackEndStore.Clinics(index) = clinic.Copy()
                 End If
             Next
-
             For Each family As FamilyClinic In dataset.FamilyClinics
+                Dim index As Integer = BackEndStore.FamilyClinics.FindIndex(Function(stored) stored.ID = family.ID)
                 If family.isNew Then
-                    BackEndStore.FamilyClinics.Add(CopyFamilyClinic(family))
-                ElseIf family.isChanged Then
-                    Dim index As Integer = BackEndStore.FamilyClinics.FindIndex(Function(stored As FamilyClinic) stored.ID = family.ID)
-                    If index >= 0 Then
-                        BackEndStore.FamilyClinics(index) = CopyFamilyClinic(family)
-                    End If
+                    BackEndStore.FamilyClinics.Add(family.Copy())
+                ElseIf family.isChanged AndAlso index >= 0 Then
+                    BackEndStore.FamilyClinics(index) = family.Copy()
                 End If
             Next
-
             Return GetClinics(id)
         End Function
 
-        ''' <summary>
-        ''' Ends every open family-clinic row of the old clinic now, and gives each of those
-        ''' families a new row at the new clinic, effective now.
-        ''' </summary>
-        Public Sub TransferFamily(ByVal oldClinicID As Guid, ByVal newClinicID As Guid, ByVal stfpID As Guid) Implements ISystemAdminProxyService.TransferFamily
+        Public Sub TransferFamily(oldClinicID As Guid, newClinicID As Guid, stfpID As Guid) Implements ISystemAdminProxyService.TransferFamily
             Dim nowUtc As Date = Date.UtcNow
-            Dim newRows As New List(Of FamilyClinic)()
-            For Each family As FamilyClinic In BackEndStore.FamilyClinics
-                If family.Cln_ID = oldClinicID AndAlso IsOpen(family, nowUtc) Then
-                    family.EndDt = nowUtc
-                    family.ModifyStfpID = stfpID
-                    family.ModifyDt = nowUtc
-
-                    Dim row As New FamilyClinic()
-                    row.ID = Guid.NewGuid()
-                    row.Cln_ID = newClinicID
-                    row.BFam_ID = family.BFam_ID
-                    row.InsertStfpID = stfpID
-                    row.InsertDt = nowUtc
-                    row.ModifyStfpID = stfpID
-                    row.ModifyDt = nowUtc
-                    row.EffectiveDt = nowUtc
-                    newRows.Add(row)
-                End If
+            For Each family As FamilyClinic In OpenFamilies(oldClinicID).ToList()
+                family.EndDt = nowUtc
+                family.ModifyStfpID = stfpID
+                family.ModifyDt = nowUtc
+                BackEndStore.FamilyClinics.Add(New FamilyClinic() With {
+                    .ID = Guid.NewGuid(),
+                    .Cln_ID = newClinicID,
+                    .BFam_ID = family.BFam_ID,
+                    .InsertStfpID = stfpID,
+                    .InsertDt = nowUtc,
+                    .ModifyStfpID = stfpID,
+                    .ModifyDt = nowUtc,
+                    .EffectiveDt = nowUtc})
             Next
-            BackEndStore.FamilyClinics.AddRange(newRows)
         End Sub
 
-        Private Shared Function IsOpen(ByVal family As FamilyClinic, ByVal nowUtc As Date) As Boolean
-            Return Not family.EndDt.HasValue OrElse family.EndDt.Value > nowUtc
-        End Function
-
-        ''' <summary>
-        ''' A copy with both flags cleared and every date in UTC.
-        ''' </summary>
-        Private Shared Function CopyClinic(ByVal source As Clinic) As Clinic
-            Dim copy As Clinic = source.Copy()
-            copy.isNew = False
-            copy.isChanged = False
-            copy.StatusEffectiveDt = source.StatusEffectiveDt.ToUniversalTime()
-            copy.StatusEndDt = ToUtc(source.StatusEndDt)
-            copy.EBTStartDt = ToUtc(source.EBTStartDt)
-            copy.InsertDt = source.InsertDt.ToUniversalTime()
-            copy.ModifyDt = source.ModifyDt.ToUniversalTime()
-            Return copy
-        End Function
-
-        ''' <summary>
-        ''' A copy with both flags cleared and every date in UTC.
-        ''' </summary>
-        Private Shared Function CopyFamilyClinic(ByVal source As FamilyClinic) As FamilyClinic
-            Dim copy As FamilyClinic = source.Copy()
-            copy.isNew = False
-            copy.isChanged = False
-            copy.InsertDt = source.InsertDt.ToUniversalTime()
-            copy.ModifyDt = source.ModifyDt.ToUniversalTime()
-            copy.EffectiveDt = source.EffectiveDt.ToUniversalTime()
-            copy.EndDt = ToUtc(source.EndDt)
-            Return copy
-        End Function
-
-        ''' <summary>
-        ''' A date already in UTC is kept; a local or unspecified one is taken as local time.
-        ''' </summary>
-        Private Shared Function ToUtc(ByVal value As Date?) As Date?
-            If Not value.HasValue Then
-                Return Nothing
-            End If
-            Return value.Value.ToUniversalTime()
+        Private Shared Function OpenFamilies(clinicID As Guid) As IEnumerable(Of FamilyClinic)
+            Return BackEndStore.FamilyClinics.Where(Function(family) family.Cln_ID = clinicID AndAlso (Not family.EndDt.HasValue OrElse family.EndDt.Value > Date.UtcNow))
         End Function
 
     End Class
