@@ -21,20 +21,27 @@ Namespace TALMEBEX.BackEnd
         Public Shared Property ErrorMessages As Dictionary(Of Integer, String)
         Public Shared Property SystemParameters As Dictionary(Of String, String)
 
+        Private Shared ReadOnly _serializer As XmlSerializer = CreateSerializer()
+
         Shared Sub New()
             Reload()
         End Sub
 
-        Public Shared Sub Reload()
+        ' Every simple property of the row types is read from an attribute.
+        Private Shared Function CreateSerializer() As XmlSerializer
             Dim attributeOverrides As New XmlAttributeOverrides()
             For Each rowType As Type In GetType(BackEndStore).Assembly.GetTypes()
                 For Each member In rowType.GetProperties().Where(Function(p) Not p.PropertyType.IsGenericType)
                     attributeOverrides.Add(rowType, member.Name, New XmlAttributes() With {.XmlAttribute = New XmlAttributeAttribute()})
                 Next
             Next
+            Return New XmlSerializer(GetType(BackEndData), attributeOverrides)
+        End Function
+
+        Public Shared Sub Reload()
             Dim data As BackEndData
             Using reader As XmlReader = XmlReader.Create(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "BackEndData.xml"))
-                data = DirectCast(New XmlSerializer(GetType(BackEndData), attributeOverrides).Deserialize(reader), BackEndData)
+                data = DirectCast(_serializer.Deserialize(reader), BackEndData)
             End Using
             CurrentStfpID = data.CurrentStfpID
             Staff = data.Staff
