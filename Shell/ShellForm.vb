@@ -12,6 +12,7 @@ Public Class ShellForm
 
     <EventPublication("New Clinic")> Public Event NewClinic As EventHandler
     <EventPublication("Close")> Public Event CloseView As EventHandler(Of EventArgs(Of Boolean))
+    <EventPublication("CloseYourView")> Public Event CloseYourView As EventHandler(Of EventArgs(Of Boolean))
 
     Private ReadOnly _clinicsMenu As New ToolStripMenuItem("&Clinics")
     Private ReadOnly _messages As New ListBox()
@@ -63,13 +64,20 @@ Public Class ShellForm
     End Sub
 
     Private Sub OnNewClinicClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        RaiseEvent NewClinic(Me, System.EventArgs.Empty)
+        If OpenViewClosed() Then RaiseEvent NewClinic(Me, System.EventArgs.Empty)
     End Sub
 
     Private Sub OnClinicClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not OpenViewClosed() Then Return
         RootWorkItem.Items.Add(DirectCast(sender, ToolStripItem).Tag, "ClinicID")
         RaiseEvent NewClinic(Me, System.EventArgs.Empty)
     End Sub
+
+    Private Function OpenViewClosed() As Boolean
+        Dim answer As New EventArgs(Of Boolean)(True)
+        RaiseEvent CloseYourView(Me, answer)
+        Return answer.Data
+    End Function
 
     Private Sub OnCloseClick(ByVal sender As Object, ByVal e As System.EventArgs)
         RaiseEvent CloseView(Me, New EventArgs(Of Boolean)(True))

@@ -179,6 +179,9 @@ Public Class JobTests
                    Ui.Answer("Save Confirmation", "Cancel")
                    ToolButton(shell, "Close").PerformClick()
                    Assert.Same(view, CurrentView(shell))
+                   Ui.Answer("Save Confirmation", "Cancel")
+                   OpenClinic(shell, "Main Street Clinic")
+                   Assert.Same(view, CurrentView(shell))
 
                    Ui.Answer("Save Confirmation", "Yes")
                    ToolButton(shell, "Close").PerformClick()
@@ -187,8 +190,10 @@ Public Class JobTests
                    Assert.Null(ToolButton(shell, "Save"))
                    Assert.False(Field(Of ListBox)(shell, "lstMessages").Visible)
 
-                   ' without changes it closes at once, and "New Clinic" then opens a new clinic
+                   ' without changes it closes at once, also when another clinic is opened, and "New Clinic" then opens a new clinic
                    OpenClinic(shell, "Main Street Clinic")
+                   Assert.Equal("Riverside Clinic West", Field(Of TextBox)(OpenClinic(shell, "Riverside Clinic West"), "txtClinicName").Text)
+                   Assert.Single(Field(Of ToolStrip)(shell, "tsMain").Items.Find("Save", False))
                    ToolButton(shell, "Close").PerformClick()
                    Assert.Null(CurrentView(shell))
                    Assert.Equal("New Clinic", OpenNewClinic(shell).HeaderText)

@@ -42,7 +42,7 @@ Public Class RuleTests
         Ui.Run(Sub()
                    Dim shell = StartShell()
                    Dim view = OpenClinic(shell, "Main Street Clinic")
-                   JobTests.PickDate(Field(Of WICDateTimePicker)(view, "dtmEndDate"), Date.Today)
+                   Driver.Raise(Field(Of WICDateTimePicker)(view, "dtmEndDate"), "OnDropDown", System.EventArgs.Empty)
                    Assert.Contains("End Date cannot be set while families are assigned to this clinic; transfer them first.", Messages(shell))
                    Ui.Answer("Transfer Families to New Clinic", "Transfer All Families", _
                              Sub(popup)
@@ -91,9 +91,11 @@ Public Class RuleTests
                    BackEndStore.SystemParameters("EBT.EBTDeliveryMethod") = "smart card"
                    Assert.Equal(5, clinicIdLength())
                    BackEndStore.SystemParameters.Remove("EBT.EBTDeliveryMethod")
+                   Ui.Answer("Save Confirmation", "No")
                    Assert.Equal(5, clinicIdLength())
                    BackEndStore.SystemParameters("EBT.EBTDeliveryMethod") = "Smart Card"
                    BackEndStore.SystemParameters("System.FoodBenefitDeliveryMethod") = " fi "
+                   Ui.Answer("Save Confirmation", "No")
                    Assert.Equal(5, clinicIdLength())
                End Sub)
     End Sub

@@ -98,6 +98,12 @@ Namespace Control
             MyBase.OnValueChanged(eventargs)
         End Sub
 
+        Private Sub ShowHeldDateOnDropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DropDown
+            If Not _isEmpty OrElse _readOnly Then Return
+            ShowDate()
+            WriteBindings()
+        End Sub
+
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
             If CanBeNull AndAlso Not _readOnly AndAlso (e.KeyCode = Keys.Delete OrElse e.KeyCode = Keys.Back) Then
                 NullableDateOnly = Nothing
