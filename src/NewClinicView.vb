@@ -62,7 +62,7 @@ Partial Public Class NewClinicView
         MyBase.OnShown(e)
         Call txtClinicName.Focus()
         ' Access rights are resolved only once the form is shown, so _unitAccess is Nothing until
-        ' then; the ZIP Validated handler reads it.
+        ' then; the ZIP Validated handler reads _canEdit, which stays True without them.
         _unitAccess = _presenter.Setsecurity("Clinic Details")
         If Not _unitAccess Is Nothing Then
             Call ViewReadOnly(Not _unitAccess.CanEdit)
@@ -221,7 +221,7 @@ Partial Public Class NewClinicView
     End Property
     Private Sub OnZipValidatedPhysical(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtZipCode.Validated
         'only validate zipcode if mode is editable not read-only. When system apdates data does that thru db connections and not thru UI, so UI componnets are canEdit False.
-        If _unitAccess.CanEdit Then
+        If _canEdit Then
             ' The presenter fills city, state and county from the new ZIP. The combos are then
             ' rebuilt from the refreshed lists, and the city box is set directly so it shows the
             ' looked-up city at once.

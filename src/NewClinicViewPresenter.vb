@@ -673,8 +673,8 @@ Public Class NewClinicViewPresenter
         _IsChange = False
         Dim clinicEntity As New ClinicsDatasetEntity
         ' If the last Validate left messages, they are shown in a box and no save is
-        ' attempted. When validation fails inside this branch, or nothing changed, success
-        ' stays True.
+        ' attempted. When validation fails inside this branch, success is False; when nothing
+        ' changed, it stays True.
         If _strErrormsg Is Nothing OrElse _strErrormsg.Length <= 0 Then
             If Not Me.View.CurrentBoundItem Is Nothing Then
                 If NewMode Then
@@ -684,6 +684,7 @@ Public Class NewClinicViewPresenter
                 End If
                 _clinicEntity = Me.View.CurrentClinic
                 _IsChange = Validate(_clinicEntity)
+                success = _IsChange
 
                 'entity could not been changed if it failed to pass validation
                 If _IsChange AndAlso _clinicDatasetEntity.CheckIfSaveNeeded Then
