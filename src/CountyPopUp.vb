@@ -1,6 +1,6 @@
 Public Class CountyPopUp
 
-    Private Sub CityPopUp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub CountyPopUp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
 

@@ -54,14 +54,14 @@ Public Class ModuleController
     End Sub
 
     ''' <summary>
-    ''' OnShowOtherNames is triggered by the "New Clinic" event and causes the new clinic
+    ''' OnNewClinic is triggered by the "New Clinic" event and causes the new clinic
     ''' screen to be added to the main workspace.
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     <EventSubscription("New Clinic", Thread:=ThreadOption.UserInterface)> _
-    Public Sub OnShowOtherNames(ByVal sender As Object, ByVal e As EventArgs)
+    Public Sub OnNewClinic(ByVal sender As Object, ByVal e As EventArgs)
 
         'Retrieve Clinic ID if it was passed in RootWorkItem Items collection.
         If WorkItem.RootWorkItem.Items.Contains("ClinicID") Then
@@ -69,11 +69,11 @@ Public Class ModuleController
             WorkItem.RootWorkItem.Items.Remove(WorkItem.RootWorkItem.Items("ClinicID"))
         End If
 
-        ' display popupwindow
-        Dim popupSmartPart As NewClinicView = _
+        ' display the clinic screen
+        Dim clinicView As NewClinicView = _
                                 ShowViewInWorkspace(Of NewClinicView)("MainWorkspace")
-        ' Close popup
-        WorkItem.SmartParts.Remove(popupSmartPart)
+        ' Remove the view from the smart parts
+        WorkItem.SmartParts.Remove(clinicView)
 
     End Sub
 
@@ -93,14 +93,14 @@ Public Class ModuleController
             New FamilyClinicTranslator())
     End Sub
     ''' <summary>
-    ''' onErrorLogPopup is triggered by a workitem that raises an event. This event triggers this routine and results
+    ''' OnTransferLAClinicPopUp is triggered by a workitem that raises an event. This event triggers this routine and results
     ''' transfer LA clinic popup window is displayed
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e">Passed specific entity to transfer to LA clinic popup</param>
     ''' <remarks></remarks>
     <EventSubscription("Transfer LA Clinic PopUp", Thread:=ThreadOption.UserInterface)> _
-    Public Sub onErrorLogPopup(ByVal sender As Object, ByVal e As EventArgs(Of cClinic))
+    Public Sub OnTransferLAClinicPopUp(ByVal sender As Object, ByVal e As EventArgs(Of cClinic))
 
         'Put Clinic Data in the WorkItem state.
 
