@@ -63,7 +63,7 @@ Partial Public Class NewClinicView
         Call txtClinicName.Focus()
         ' Access rights are resolved only once the form is shown, so _unitAccess is Nothing until
         ' then; the ZIP Validated handler reads _canEdit, which stays True without them.
-        _unitAccess = _presenter.Setsecurity("Clinic Details")
+        _unitAccess = _presenter.GetUnitAccess("Clinic Details")
         If Not _unitAccess Is Nothing Then
             Call ViewReadOnly(Not _unitAccess.CanEdit)
             _canEdit = _unitAccess.CanEdit
@@ -323,7 +323,7 @@ Partial Public Class NewClinicView
 
         ' Only edits to an item trigger revalidation; resets and adds do not.
         If e.ListChangedType = ListChangedType.ItemChanged Then
-            Dim comp As Boolean = _presenter.Validate(Me.CurrentBoundItem)
+            _presenter.Validate(Me.CurrentBoundItem)
         End If
     End Sub
 
@@ -346,7 +346,7 @@ Partial Public Class NewClinicView
     Public Sub GetLAID() Implements INewClinicView.GetLAID
         Dim localAgencyList As New ClientList(Of LAClinicCountiesController.Interface.BusinessEntities.cLocalAgency)
         Dim localAgencySearchCrit As New Hashtable
-        Dim localAgencyDataList As New ClientList(Of LAClinicCountiesController.Interface.BusinessEntities.cLocalAgency)
+        Dim localAgencyDataList As ClientList(Of LAClinicCountiesController.Interface.BusinessEntities.cLocalAgency)
 
         ' The local agency is looked up by its FF ID in the presenter's agency list.
         localAgencySearchCrit.Add("FFLocalAgencyID", CurrentBoundItem.FFLocalAgencyID)
@@ -438,7 +438,7 @@ Partial Public Class NewClinicView
         Call ctrlTransferFamilies()
 
         If Not _presenter Is Nothing Then
-            Dim comp As Boolean = _presenter.Validate(CurrentBoundItem)
+            _presenter.Validate(CurrentBoundItem)
         End If
 
     End Sub
@@ -458,11 +458,7 @@ Partial Public Class NewClinicView
         ''When we use the control to clear our phone numbers we use "(    )     -" as the default empty format or we sould
         ''set the property to empty . We need to clear our phone numbers when we clear it from the control. 
 
-        Dim PhoneNumber As Boolean = True
-
-        ' PhoneNumber is always True, so this branch is chosen by which masked box raised the
-        ' event.
-        If PhoneNumber = (sender Is txtBusinessPhoneNumber) Then
+        If sender Is txtBusinessPhoneNumber Then
 
             If (txtBusinessPhoneNumber.Text.Equals(String.Empty)) Then
                 CurrentBoundItem.PhoneNumber = String.Empty
@@ -470,7 +466,7 @@ Partial Public Class NewClinicView
                 CurrentBoundItem.PhoneNumber = String.Empty
             End If
 
-        ElseIf PhoneNumber = (sender Is txtBusinessFaxNumber) Then
+        ElseIf sender Is txtBusinessFaxNumber Then
 
             If (txtBusinessFaxNumber.Text.Equals(String.Empty)) Then
                 CurrentBoundItem.FaxNumber = String.Empty
@@ -483,41 +479,32 @@ Partial Public Class NewClinicView
 
     End Sub
     Public Sub SelectDefaultAltitude()
-        Dim itemFound As Boolean = False
-
         ' Selects the code matching the clinic's AltitudeCd; with no match, the current selection
         ' is kept.
         For index As Integer = 0 To cboClinicAltitude.Items.Count - 1
             If CType(cboClinicAltitude.Items(index), CodeController.Interface.BusinessEntities.cCode).AssignedCd = CurrentBoundItem.AltitudeCd Then
                 cboClinicAltitude.SelectedIndex = index
-                itemFound = True
                 Exit For
             End If
         Next
     End Sub
 
     Public Sub SelectDefaultLA()
-        Dim itemFound As Boolean = False
-
         ' Matches on FFLocalAgencyID rather than the bound LA_ID; with no match, the selection is
         ' unchanged.
         For index As Integer = 0 To cboLocalAgency.Items.Count - 1
             If CType(cboLocalAgency.Items(index), LAClinicCountiesController.Interface.BusinessEntities.cLocalAgency).FFLocalAgencyID = CurrentBoundItem.FFLocalAgencyID Then
                 cboLocalAgency.SelectedIndex = index
-                itemFound = True
                 Exit For
             End If
         Next
     End Sub
 
     Public Sub SelectDefaultScale()
-        Dim itemFound As Boolean = False
-
         For index As Integer = 0 To cboScaleType.Items.Count - 1
             ' Selects the code matching ScalesUsedCd; with no match, the selection is unchanged.
             If CType(cboScaleType.Items(index), CodeController.Interface.BusinessEntities.cCode).AssignedCd = CurrentBoundItem.ScalesUsedCd Then
                 cboScaleType.SelectedIndex = index
-                itemFound = True
                 Exit For
             End If
         Next

@@ -160,7 +160,7 @@ Public Class NewClinicViewPresenter
         ShowSystemMessage()
     End Sub
 
-    Private Sub GetId()
+    Private Sub StoreSourceClinic()
         WorkItem.State("StateWide") = Me.Data
     End Sub
 
@@ -169,8 +169,7 @@ Public Class NewClinicViewPresenter
         ' Fetched once and cached. A Nothing value is stored as an empty string, otherwise the
         ' value is trimmed, so callers always get a non-null string.
         If _defaultAreaCode Is Nothing Then
-            Dim ParamCategory As String = "System.DefaultAreaCode"
-            _defaultAreaCode = _systemParameterService.GetSystemParameter(ParamCategory)
+            _defaultAreaCode = _systemParameterService.GetSystemParameter("System.DefaultAreaCode")
             If _defaultAreaCode.CharacterValue Is Nothing Then
                 _defaultAreaCode.CharacterValue = String.Empty
             Else
@@ -190,10 +189,9 @@ Public Class NewClinicViewPresenter
         _clinicDatasetEntity.cClinicList.Add(clinicEntity)
         Return _clinicDatasetEntity
     End Function
-    Public Function Setsecurity(ByVal viewName As String) As IUnitAccess
+    Public Function GetUnitAccess(ByVal viewName As String) As IUnitAccess
         Dim service As ISecurityService = WorkItem.Services.Get(Of ISecurityService)(True)
-        Dim u As IUnitAccess = service.GetUnitPermission(viewName)
-        Return u
+        Return service.GetUnitPermission(viewName)
     End Function
 
 #Region "public properties"
@@ -231,8 +229,6 @@ Public Class NewClinicViewPresenter
             If _laClinicService Is Nothing Then
                 _laClinicService = WorkItem.Services.Get(Of ILocalAgencyService)
             End If
-            Dim loginService As ILoginService = WorkItem.Services.Get(Of ILoginService)
-
             Return _laClinicService.GetClinics
         End Get
     End Property
@@ -250,7 +246,7 @@ Public Class NewClinicViewPresenter
             End If
         End If
 
-        Return Convert.ToBoolean(_isEBTFoodDelivery)
+        Return _isEBTFoodDelivery.Value
     End Function
 
     Public Function IsOffLineEBT() As Boolean
@@ -275,10 +271,10 @@ Public Class NewClinicViewPresenter
     ''' </summary>
     Public Function GetActiveLA() As ClientList(Of cLocalAgency)
         Dim la As ClientList(Of cLocalAgency)
-        Dim _allLocalAgency As ClientList(Of cLocalAgency)
-        _allLocalAgency = _laClinicService.GetLocalAgencies(True)
+        Dim allLocalAgencies As ClientList(Of cLocalAgency)
+        allLocalAgencies = _laClinicService.GetLocalAgencies(True)
         la = New ClientList(Of cLocalAgency)
-        For Each aLA As cLocalAgency In _allLocalAgency
+        For Each aLA As cLocalAgency In allLocalAgencies
             If aLA.Status.Trim = "A" Then
                 la.Add(aLA)
             End If
@@ -288,19 +284,19 @@ Public Class NewClinicViewPresenter
         If NewMode Then
             Return la
         Else
-            Return _allLocalAgency
+            Return allLocalAgencies
         End If
     End Function
 
     ''' <summary>
     ''' True only when the agency with this ID has trimmed status "A".
     ''' </summary>
-    Private Function IsActiveLA(ByVal _laID As Guid) As Boolean
+    Private Function IsActiveLA(ByVal laID As Guid) As Boolean
         Dim la As cLocalAgency = Nothing
-        Dim _allLocalAgency As ClientList(Of cLocalAgency)
-        _allLocalAgency = _laClinicService.GetLocalAgencies(True)
-        For Each aLA As cLocalAgency In _allLocalAgency
-            If _laID = aLA.ID Then
+        Dim allLocalAgencies As ClientList(Of cLocalAgency)
+        allLocalAgencies = _laClinicService.GetLocalAgencies(True)
+        For Each aLA As cLocalAgency In allLocalAgencies
+            If laID = aLA.ID Then
                 la = aLA
                 Exit For
             End If
@@ -308,12 +304,8 @@ Public Class NewClinicViewPresenter
         Return la.Status.Trim = "A"
     End Function
 
-    Public Function GetFFLocalAgencyID(ByVal _id As Guid) As Short
-        Dim localAgency As cLocalAgency
-
-        localAgency = _laClinicService.GetLocalAgencyByID(_id)
-
-        Return localAgency.FFLocalAgencyID
+    Public Function GetFFLocalAgencyID(ByVal id As Guid) As Short
+        Return _laClinicService.GetLocalAgencyByID(id).FFLocalAgencyID
 
     End Function
 
@@ -326,14 +318,7 @@ Public Class NewClinicViewPresenter
             If _laClinicService Is Nothing Then
                 _laClinicService = New LAClinicCountiesController.Services.LocalAgencyService
             End If
-            Dim _inActive As Boolean = False
-            If NewMode Then
-                _inActive = False
-            Else
-                _inActive = True
-            End If
-
-            _clinicList = _laClinicService.GetAllLocalAgencies(_inActive)
+            _clinicList = _laClinicService.GetAllLocalAgencies(Not NewMode)
             Return _clinicList
         End Get
     End Property
@@ -421,7 +406,7 @@ Public Class NewClinicViewPresenter
                 _sourceClinicDatasetEntity = _translator.Translate(Of cClinicsDatasetEntity)(sourceClinicsDatasetEntity)
                 ' Publishes the source dataset to WorkItem.State("StateWide") before the
                 ' controls are bound.
-                GetId()
+                StoreSourceClinic()
                 If _clinicDatasetEntity.cClinicList.Count <> 0 Then
                     SetClinicID()
                     SetDropdownBind()
@@ -439,10 +424,8 @@ Public Class NewClinicViewPresenter
 
     Public ReadOnly Property GetValidateAllClinic() As ClientList(Of cClinicList)
         Get
-            Dim _list As ClientList(Of cClinicList)
             Dim lads As New LAClinicCountiesController.Services.LocalAgencyService
-            _list = lads.GetClinics
-            Return _list
+            Return lads.GetClinics
         End Get
     End Property
 
@@ -547,9 +530,6 @@ Public Class NewClinicViewPresenter
 
         If Not item Is Nothing Then
 
-            Dim errorCounter As Integer = 0
-            Dim hs As New Hashtable
-
             ' The duplicate check runs only when a clinic ID and a local agency are set and
             ' the ID differs from the one loaded or last saved (OriginalID). A match needs both FFClinicID
             ' and FFLocalAgencyID, so clinic 12 under agency 3 and clinic 12 under agency 5
@@ -619,7 +599,7 @@ Public Class NewClinicViewPresenter
 
         ''''''''''''''''''''''''''' show validate error list '''''''''''''''''''''''''''''''''
         Dim eMess As IErrorMessageService
-        Dim _List As New ClientList(Of cErrorMessage)
+        Dim messageList As New ClientList(Of cErrorMessage)
         eMess = WorkItem.Services.Get(Of IErrorMessageService)(True)
 
         ' The buffer is emptied on every validation, so it holds only the messages of the
@@ -641,15 +621,15 @@ Public Class NewClinicViewPresenter
 
             _strErrormsg.AppendLine(emessDc.PublicErrorDc)
 
-            _List.Add(emessDc)
+            messageList.Add(emessDc)
 
         Next
 
 
         ' Raised on every call, including with an empty list when validation passes.
-        RaiseEvent SendMessages(Me, New TALMEBEX.Infrastructure.Interface.EventArgs(Of ClientList(Of cErrorMessage))(_List))
+        RaiseEvent SendMessages(Me, New TALMEBEX.Infrastructure.Interface.EventArgs(Of ClientList(Of cErrorMessage))(messageList))
 
-        Return _List.Count = 0
+        Return messageList.Count = 0
 
 
     End Function
@@ -666,12 +646,12 @@ Public Class NewClinicViewPresenter
 
     Protected Overrides Function Save() As Boolean
         Me.View.SetFocus()
-        Dim _IsChange As Boolean
-        Dim _clinicEntity As cClinic
+        Dim isValid As Boolean
+        Dim clinic As cClinic
         Dim success As Boolean = True
         Dim savedClinicID As Integer = 0
-        _IsChange = False
-        Dim clinicEntity As New ClinicsDatasetEntity
+        isValid = False
+        Dim clinicEntity As ClinicsDatasetEntity
         ' If the last Validate left messages, they are shown in a box and no save is
         ' attempted. When validation fails inside this branch, success is False; when nothing
         ' changed, it stays True.
@@ -682,18 +662,18 @@ Public Class NewClinicViewPresenter
                     ' validated.
                     Me.View.GetLAID()
                 End If
-                _clinicEntity = Me.View.CurrentClinic
-                _IsChange = Validate(_clinicEntity)
-                success = _IsChange
+                clinic = Me.View.CurrentClinic
+                isValid = Validate(clinic)
+                success = isValid
 
                 'entity could not been changed if it failed to pass validation
-                If _IsChange AndAlso _clinicDatasetEntity.CheckIfSaveNeeded Then
+                If isValid AndAlso _clinicDatasetEntity.CheckIfSaveNeeded Then
                     clinicEntity = _translator.Translate(Of ClinicsDatasetEntity)(_clinicDatasetEntity)
 
                     ' Captured before SaveClinics replaces the dataset, then handed to the
                     ' view for rebinding.
-                    savedClinicID = _clinicEntity.FFClinicID
-                    clinicEntity = _SystemAdminService.SaveClinics(_clinicEntity.ID, clinicEntity)
+                    savedClinicID = clinic.FFClinicID
+                    clinicEntity = _SystemAdminService.SaveClinics(clinic.ID, clinicEntity)
                     _clinicDatasetEntity = _translator.Translate(Of cClinicsDatasetEntity)(clinicEntity)
                     SetClinicID()
                     ' After a save, the agency/clinic cache is refreshed and the validation
@@ -722,12 +702,12 @@ Public Class NewClinicViewPresenter
     ''' </summary>
     Protected Function CheckAndSave() As Boolean
         Me.View.SetFocus()
-        Dim _IsChange As Boolean
+        Dim saveNeeded As Boolean
         Dim success As Boolean = True
-        _IsChange = False
+        saveNeeded = False
         If Not _clinicDatasetEntity Is Nothing Then
-            _IsChange = _clinicDatasetEntity.CheckIfSaveNeeded
-            If _IsChange Then
+            saveNeeded = _clinicDatasetEntity.CheckIfSaveNeeded
+            If saveNeeded Then
                 Dim eMess As IErrorMessageService
                 eMess = WorkItem.Services.Get(Of IErrorMessageService)(True)
                 Dim emessDc As cErrorMessage = eMess.GetErrorMessage(9041)
@@ -764,16 +744,16 @@ Public Class NewClinicViewPresenter
     Public Sub OnZipCodeChange(ByVal clinic As cClinic)
 
         If Not String.IsNullOrEmpty(clinic.PhysicalZipCode) AndAlso clinic.PhysicalZipCode.Length = 5 Then
-            Dim Z As cZipCodeLookUp = GetZipCode(clinic.PhysicalZipCode)
+            Dim zipLookUp As cZipCodeLookUp = GetZipCode(clinic.PhysicalZipCode)
 
-            Dim numOfCities As Integer = Z.cCityList.Count
+            Dim numOfCities As Integer = zipLookUp.cCityList.Count
             If numOfCities = 1 Then
-                clinic.PhysicalCity = Z.cCityList(0).CityName
+                clinic.PhysicalCity = zipLookUp.cCityList(0).CityName
             ElseIf numOfCities > 0 Then
                 ' The mouse lock is lifted around the city and county popups and restored
                 ' afterwards. The state popup is raised without this.
                 Me.TempUnLockMouse()
-                WorkItem.RootWorkItem.State("PopupInput") = Z.cCityList
+                WorkItem.RootWorkItem.State("PopupInput") = zipLookUp.cCityList
                 RaiseEvent ChooseCity(Me, New System.EventArgs)
                 ' The popup event is raised synchronously, and its handler is expected to have
                 ' put the chosen item in RootWorkItem.State("PopupOutput") before control
@@ -785,14 +765,13 @@ Public Class NewClinicViewPresenter
                 clinic.PhysicalCity = String.Empty
             End If
 
-            Dim numOfCounties As Integer = Z.cCountyList.Count
+            Dim numOfCounties As Integer = zipLookUp.cCountyList.Count
             If numOfCounties = 1 Then
-                Dim aCounty As cCounty = Z.cCountyList(0)
-                clinic.PhysicalCountyNm = Z.cCountyList(0).CountyName
+                clinic.PhysicalCountyNm = zipLookUp.cCountyList(0).CountyName
 
             ElseIf numOfCounties > 0 Then
                 Me.TempUnLockMouse()
-                WorkItem.RootWorkItem.State("PopupInput") = Z.cCountyList
+                WorkItem.RootWorkItem.State("PopupInput") = zipLookUp.cCountyList
                 RaiseEvent ChooseCounty(Me, New System.EventArgs)
                 Dim selectCounty As cCounty = DirectCast(WorkItem.RootWorkItem.State("PopupOutput"), cCounty)
                 If selectCounty IsNot Nothing Then
@@ -804,12 +783,11 @@ Public Class NewClinicViewPresenter
             End If
 
 
-            Dim numOfStates As Integer = Z.cStateList.Count
+            Dim numOfStates As Integer = zipLookUp.cStateList.Count
             If numOfStates = 1 Then
-                Dim aState As cState = Z.cStateList(0)
-                clinic.PhysicalState = Z.cStateList(0).StateAbbreviation
+                clinic.PhysicalState = zipLookUp.cStateList(0).StateAbbreviation
             ElseIf numOfStates > 0 Then
-                WorkItem.RootWorkItem.State("PopupInput") = Z.cStateList
+                WorkItem.RootWorkItem.State("PopupInput") = zipLookUp.cStateList
                 RaiseEvent ChooseState(Me, New System.EventArgs)
                 Dim selectState As cState = DirectCast(WorkItem.RootWorkItem.State("PopupOutput"), cState)
                 If Not String.IsNullOrEmpty(selectState.StateAbbreviation) Then
@@ -859,7 +837,7 @@ Public Class NewClinicViewPresenter
     ''' validate and does not refresh the cache.
     ''' </summary>
     Public Function SaveTransferClinic(ByVal id As Guid, ByVal objClinicDS As cClinicsDatasetEntity)
-        Dim clinicEntity As New ClinicsDatasetEntity
+        Dim clinicEntity As ClinicsDatasetEntity
         Dim objClinicDSEntity As cClinicsDatasetEntity
         clinicEntity = _translator.Translate(Of ClinicsDatasetEntity)(objClinicDS)
         clinicEntity = _SystemAdminService.SaveClinics(id, clinicEntity)
@@ -881,11 +859,11 @@ Public Class NewClinicViewPresenter
             _SystemAdminService.TransferFamily(oldClinicID, newClinicID, CurrentStfpID)
 
 
-            Dim _oldClinic As ClinicsDatasetEntity = _SystemAdminService.GetClinics(oldClinicID)
-            oldClinic = _translator.Translate(Of cClinicsDatasetEntity)(_oldClinic)
+            Dim storedOldClinic As ClinicsDatasetEntity = _SystemAdminService.GetClinics(oldClinicID)
+            oldClinic = _translator.Translate(Of cClinicsDatasetEntity)(storedOldClinic)
 
-            Dim _newClinic As ClinicsDatasetEntity = _SystemAdminService.GetClinics(newClinicID)
-            newClinic = _translator.Translate(Of cClinicsDatasetEntity)(_newClinic)
+            Dim storedNewClinic As ClinicsDatasetEntity = _SystemAdminService.GetClinics(newClinicID)
+            newClinic = _translator.Translate(Of cClinicsDatasetEntity)(storedNewClinic)
 
             ' Set only after the transfer and both reloads have succeeded. Validate reads it
             ' to allow an end date on a clinic that still lists families.
