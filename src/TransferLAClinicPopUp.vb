@@ -131,9 +131,7 @@ Public Class TransferLAClinicPopUp
 
     End Sub
     Private Function GetClinic(ByVal clinicID As System.Guid) As cClinicsDatasetEntity
-        Dim DestinationClinicDatasetEntity As cClinicsDatasetEntity
-        DestinationClinicDatasetEntity = _presenter.GetClinic(clinicID)
-        Return DestinationClinicDatasetEntity
+        Return _presenter.GetClinic(clinicID)
     End Function
     Private Function GetNewClinic() As cClinicsDatasetEntity
         ' As a side effect, this replaces the stored destination entity.
@@ -159,8 +157,7 @@ Public Class TransferLAClinicPopUp
     ''' </summary>
     Public ReadOnly Property CurrentClinic() As cClinic Implements INewClinicView.CurrentClinic
         Get
-            Dim objClinic As cClinic = Nothing
-            Return objClinic
+            Return Nothing
         End Get
     End Property
     ''' <summary>
@@ -177,7 +174,6 @@ Public Class TransferLAClinicPopUp
         Dim errorMessageService As IErrorMessageService _
                             = _presenter.WorkItem.Services.Get(Of IErrorMessageService)(True)
         If _sourceClinicDatasetEntity.cClinicList.Item(0).ID = _destinationClinicDatasetEntity.cClinicList.Item(0).ID Then
-            Dim clientErrorMessageList As New ClientList(Of cErrorMessage)
             Dim clinicNameMessage As cErrorMessage = errorMessageService.GetErrorMessage(9010)
             ' The message text is a format string whose first two placeholders take these labels.
             clinicNameMessage.PublicErrorDc = String.Format(clinicNameMessage.PublicErrorDc, "Destination Clinic", "the Source Clinic")
@@ -186,13 +182,12 @@ Public Class TransferLAClinicPopUp
         Else
             ' This clears any earlier same-clinic error before the confirmation box appears.
             Me.SetStatusBarError = ""
-            Dim clientErrorMessageList1 As New ClientList(Of cErrorMessage)
-            Dim clinicNameMessage1 As cErrorMessage = errorMessageService.GetErrorMessage(2558)
+            Dim confirmMessage As cErrorMessage = errorMessageService.GetErrorMessage(2558)
 
             ' Placeholder 0 of message 2558 takes the destination clinic name.
-            clinicNameMessage1.PublicErrorDc = String.Format(clinicNameMessage1.PublicErrorDc, _destinationClinicDatasetEntity.cClinicList.Item(0).Name)
+            confirmMessage.PublicErrorDc = String.Format(confirmMessage.PublicErrorDc, _destinationClinicDatasetEntity.cClinicList.Item(0).Name)
 
-            If MessageBox.Show(clinicNameMessage1.PublicErrorDc, "Transfer", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show(confirmMessage.PublicErrorDc, "Transfer", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                 _presenter.TransferFamilyClinics(_sourceClinicDatasetEntity, _destinationClinicDatasetEntity)
                 Me.SetStatusBarError = ""
                 _presenter.OnCloseView()
@@ -225,10 +220,10 @@ Public Class TransferLAClinicPopUp
     ''' Every source family-clinic row gets EndDt set to the current moment and is flagged as
     ''' changed. It needs _sourceClinicDatasetEntity to be set first.
     ''' </summary>
-    Public Sub CloseSourceClinicFamiliy()
-        Dim previousDayStartDate As Date = Date.Now
+    Public Sub CloseSourceClinicFamily()
+        Dim endDate As Date = Date.Now
         For Each sourceFamilyClinic As cFamilyClinic In _sourceClinicDatasetEntity.cClinicList.Item(0).cFamilyClinicList
-            sourceFamilyClinic.EndDt = previousDayStartDate
+            sourceFamilyClinic.EndDt = endDate
             sourceFamilyClinic.isChanged = True
         Next
     End Sub
