@@ -270,19 +270,19 @@ Public Class NewClinicViewPresenter
     ''' appear.
     ''' </summary>
     Public Function GetActiveLA() As ClientList(Of cLocalAgency)
-        Dim la As ClientList(Of cLocalAgency)
+        Dim activeLocalAgencies As ClientList(Of cLocalAgency)
         Dim allLocalAgencies As ClientList(Of cLocalAgency)
         allLocalAgencies = _laClinicService.GetLocalAgencies(True)
-        la = New ClientList(Of cLocalAgency)
+        activeLocalAgencies = New ClientList(Of cLocalAgency)
         For Each aLA As cLocalAgency In allLocalAgencies
             If aLA.Status.Trim = "A" Then
-                la.Add(aLA)
+                activeLocalAgencies.Add(aLA)
             End If
         Next
         '' *since current LA could be inactive, -- ("for NEW clinics, show only active LAs")
         '' *we therefore need to compare statuses 
         If NewMode Then
-            Return la
+            Return activeLocalAgencies
         Else
             Return allLocalAgencies
         End If
@@ -424,8 +424,8 @@ Public Class NewClinicViewPresenter
 
     Public ReadOnly Property GetValidateAllClinic() As ClientList(Of cClinicList)
         Get
-            Dim lads As New LAClinicCountiesController.Services.LocalAgencyService
-            Return lads.GetClinics
+            Dim localAgencyService As New LAClinicCountiesController.Services.LocalAgencyService
+            Return localAgencyService.GetClinics
         End Get
     End Property
 
